@@ -1,5 +1,5 @@
 Imports cspModComSpread.modComSpread
-Imports cspCalculateStructure.modSmartCheckStructure
+Imports valneZo.modSmartCheckStructure
 Imports valneZo.modROICheck
 
 Public Class frmROICheckResult

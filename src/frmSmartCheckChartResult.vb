@@ -1,8 +1,8 @@
 Option Strict Off
 Option Explicit On
 
-Imports pelnodexModCommon
-Imports pelnodexModComSpread
+Imports cspModCommon
+Imports cspModComSpread
 Imports FarPoint.Win.Spread
 Imports FarPoint.Win.Spread.Model
 
@@ -135,7 +135,7 @@ Public Class frmSmartCheckChartResult
     End Function
 
 
-    Private Sub chkSetup_Click()
+    Private Sub chkSetup_Click(sender As Object, e As EventArgs) Handles chkSetup.Click
         If chkSetup.Checked = True Then
             setupUpdate("Y")
         Else
@@ -248,7 +248,7 @@ Public Class frmSmartCheckChartResult
 
 
         With sprList.Sheets(0)
-            gubun = Left(Trim(.Cells(Row, .Columns("점검구분").Index).Value), 1)
+            gubun = Strings.Left(Trim(.Cells(Row, .Columns("점검구분").Index).Value), 1)
             ' Val of a non-digit is 0, so only check types starting with 1 to 6 can be excluded.
             If Val(gubun) < 1 Or Val(gubun) > 6 Then Exit Sub
 
@@ -335,7 +335,7 @@ Public Class frmSmartCheckChartResult
 
         If e.Button = MouseButtons.Right Then
             With sprList.Sheets(0)
-                gubun = Left(Trim(.Cells(e.Row, .Columns("점검구분").Index).Value), 1)
+                gubun = Strings.Left(Trim(.Cells(e.Row, .Columns("점검구분").Index).Value), 1)
                 ' The context menu is attached only for check types 1 to 6 that have an error code
                 ' and are not already excluded ("Y").
                 If Val(gubun) < 1 Or Val(gubun) > 6 Then Exit Sub

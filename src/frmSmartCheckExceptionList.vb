@@ -100,7 +100,7 @@ Public Class frmSmartCheckExceptionList
         With sprList.Sheets(0)
             sTaskID = Trim(.Cells(Row, .Columns("점검코드").Index).Value)
             If Trim(sTaskID) <> "" Then
-                sgubun = Left(Trim(.Cells(Row, .Columns("점검구분").Index).Value), 1)
+                sgubun = Strings.Left(Trim(.Cells(Row, .Columns("점검구분").Index).Value), 1)
                 ' The first character of the category text is read as a number. Only 1 to 6 is
                 ' passed on, and an empty or non-numeric value gives 0 and does nothing.
                 If Val(sgubun) < 1 Or Val(sgubun) > 6 Then Exit Sub

@@ -1,10 +1,10 @@
-Imports pelnodexModCommon
-Imports pelnodexModComSpread
+Imports cspModCommon
+Imports cspModComSpread
 Imports DevComponents.DotNetBar
 Imports Newtonsoft.Json
 Imports DevComponents.DotNetBar.Controls
 Imports System.Runtime.Serialization.Formatters
-Imports pelnodexVarSetup
+Imports cspVarSetup
 Public Class frmSmartCheckHospInfo
     Dim hospR As modSmartCheckStructure.hospitalRecord
     Dim formLoaded As Boolean = False
@@ -21,12 +21,12 @@ Public Class frmSmartCheckHospInfo
 
         ' A blank oSaup keeps whatever item saupComboSet selected.
         If Not Trim(oSaup) = "" Then
-            pelnodexModCommon.csCombo.SelectedValue(cmbSaup, 0) = oSaup
+            cspModCommon.csCombo.SelectedValue(cmbSaup, 0) = oSaup
         End If
 
         kwamokComboSet()
 
-        Dim oSaupValue As String = pelnodexModCommon.csCombo.SelectedValue(cmbSaup, 0)
+        Dim oSaupValue As String = cspModCommon.csCombo.SelectedValue(cmbSaup, 0)
         hospitalSetting(oSaupValue)
 
         ' This flag is set only after the combos are filled and the first record is shown, so
@@ -142,7 +142,7 @@ Public Class frmSmartCheckHospInfo
 
     Private Sub cmbSaup_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmbSaup.SelectedValueChanged
         If formLoaded = True Then
-            Dim oSaup As String = pelnodexModCommon.csCombo.SelectedValue(cmbSaup, 0)
+            Dim oSaup As String = cspModCommon.csCombo.SelectedValue(cmbSaup, 0)
             ' An empty or non-numeric value gives Val 0, so no reload happens until a real
             ' business is chosen.
             If Val(oSaup) < 1 Then
@@ -172,7 +172,7 @@ Public Class frmSmartCheckHospInfo
         Dim oHosp As New modSmartCheckStructure.hospitalRecord
         oHosp.Initialize()
 
-        oHosp.Saup = pelnodexModCommon.csCombo.SelectedValue(cmbSaup, 0)
+        oHosp.Saup = cspModCommon.csCombo.SelectedValue(cmbSaup, 0)
 
         ' Only business values 1 to 4 are accepted. A blank or non-numeric selection gives Val 0
         ' and is rejected.
@@ -234,7 +234,7 @@ Public Class frmSmartCheckHospInfo
 
         oHosp.sTel = Trim(txtHosTel.Text)
         oHosp.SFax = Trim(txtHosFax.Text)
-        oHosp.sSubject = pelnodexModCommon.csCombo.SelectedValue(cmbKwamok, 0)
+        oHosp.sSubject = cspModCommon.csCombo.SelectedValue(cmbKwamok, 0)
 
         ' With no subject selected, the value is "" and Val gives 0, so the general code "0000" is
         ' sent.
@@ -293,7 +293,7 @@ Public Class frmSmartCheckHospInfo
         Dim oHosp As New modSmartCheckStructure.hospitalRecord
         oHosp.Initialize()
 
-        oHosp.Saup = pelnodexModCommon.csCombo.SelectedValue(cmbSaup, 0)
+        oHosp.Saup = cspModCommon.csCombo.SelectedValue(cmbSaup, 0)
 
         If Val(oHosp.Saup) < 1 Or Val(oHosp.Saup) > 4 Then
             MsgBox("사업자를 선택하세요.!!", MsgBoxStyle.Information, "가 나 다 시 스 템 (주)")

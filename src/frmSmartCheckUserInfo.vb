@@ -1,6 +1,6 @@
 Imports System.Xml
-Imports pelnodexModCommon
-Imports pelnodexModComSpread
+Imports cspModCommon
+Imports cspModComSpread
 Imports valneZo.modSmartCheckStructure
 
 Public Class frmSmartCheckUserInfo

@@ -1,10 +1,10 @@
-Imports pelnodexModCommon
-Imports pelnodexModCommon.modCommon
-Imports pelnodexModComSpread.modComSpread
+Imports cspModCommon
+Imports cspModCommon.modCommon
+Imports cspModComSpread.modComSpread
 Imports System.Data.OleDb
 Imports System.IO
-Imports pelnodexVarSetup.modVariables
-Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports cspVarSetup.modVarSetup
+Imports cspCalculateStructure.clsCalculateStructure
 Imports valneZo.modEDIStructure
 Module modPreCheck
     Declare Ansi Function OrderCheckGen Lib "PreCheckOrderCheck.dll" (pHandle As Integer, pVersion As String, pData As String) As String

@@ -1,6 +1,6 @@
-Imports pelnodexModCommon
-Imports pelnodexModCommon.modCommon
-Imports pelnodexCalculateStructure.clsCalculateStructure
+Imports cspModCommon
+Imports cspModCommon.modCommon
+Imports cspCalculateStructure.clsCalculateStructure
 
 Imports Microsoft
 Imports Newtonsoft
@@ -443,7 +443,7 @@ Module modROICheck
         strReader.Close()
 
         With JObject.Parse(aStr)
-            If UCase(.SelectToken("Status")) <> "TRUE" Then
+            If UCase(CStr(.SelectToken("Status"))) <> "TRUE" Then
                 Return False
             End If
         End With
@@ -714,7 +714,7 @@ Module modROICheck
         strReader.Close()
 
         With JObject.Parse(aStr)
-            If UCase(.SelectToken("Status")) <> "TRUE" Then
+            If UCase(CStr(.SelectToken("Status"))) <> "TRUE" Then
                 Return False
             End If
 

@@ -28,6 +28,8 @@ Module modSmartCheck
 	Public Declare Function Set_TimeOut Lib "SCHECK.dll" (ByVal TimeOut As Integer) As Integer
 	Public Declare Function Get_MACAddress Lib "SCHECK.dll" () As Integer
 
+	Public Declare Auto Function SendMessageStr Lib "user32" Alias "SendMessage" (ByVal hWnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As String) As Integer
+
 	Public Sub baseTableCreate()
 
 		TableCreate(myCon, "", WSREC.DBDir, "smartcheckbase")
@@ -87,7 +89,7 @@ Module modSmartCheck
 
 		Cmb.Items.Clear()
 		If AddAll = True Then
-			csCombo.ItemsAdd("00 전체")
+			csCombo.ItemsAdd(Cmb, "00 전체", "00")
 		End If
 
 		sSql = " SELECT doctor_saup, doctor_kwamok FROM doctor"
@@ -1074,6 +1076,51 @@ Module modSmartCheck
 
 		If Trim(sh) = "" Then Return False
 		Return True
+
+	End Function
+
+
+	'차트번호로 수진자명 검색
+	Public Function wjSunameSeek(ByVal Chart As String) As String
+		Dim sTBLs As DataTable = My_SELECT(myCon, " SELECT wj_suname FROM wj WHERE wj_chart = @p0 ", WSREC.DBDir, Chart)
+
+		If sTBLs.Rows.Count < 1 Then Return ""
+		Return Trim(sTBLs.Rows(0)!wj_suname & "")
+
+	End Function
+
+
+	'컴퓨터이름으로 아이피 검색 (찾을 수 없으면 "")
+	Public Function ComputerIPSeek(ByVal sComName As String) As String
+		Try
+			For Each ipA As Net.IPAddress In Net.Dns.GetHostAddresses(sComName)
+				If ipA.AddressFamily = Net.Sockets.AddressFamily.InterNetwork Then Return ipA.ToString
+			Next
+		Catch ex As Exception
+		End Try
+		Return ""
+
+	End Function
+
+	'아이피를 가진 컴퓨터의 Mac Address (이 컴퓨터의 네트워크 카드, 또는 ARP 목록에서 검색; 모르면 "")
+	Public Function getMACAddressFromIP(ByVal sIP As String) As String
+		Dim sMac As String = ""
+
+		For Each nic As Net.NetworkInformation.NetworkInterface In Net.NetworkInformation.NetworkInterface.GetAllNetworkInterfaces()
+			For Each uA As Net.NetworkInformation.UnicastIPAddressInformation In nic.GetIPProperties().UnicastAddresses
+				If uA.Address.ToString = sIP Then sMac = nic.GetPhysicalAddress().ToString
+			Next
+		Next
+
+		If sMac = "" AndAlso File.Exists("/proc/net/arp") Then
+			For Each sLine As String In File.ReadAllLines("/proc/net/arp")
+				Dim sField() As String = Split(Trim(Text.RegularExpressions.Regex.Replace(sLine, "\s+", " ")), " ")
+				If UBound(sField) >= 3 AndAlso sField(0) = sIP Then sMac = Replace(sField(3), ":", "")
+			Next
+		End If
+
+		If sMac = "" Then Return ""
+		Return String.Join("-", Enumerable.Range(0, sMac.Length \ 2).Select(Function(n) sMac.Substring(n * 2, 2)))
 
 	End Function
 

@@ -283,7 +283,7 @@ Module modSmartCheckStructure
     ''' <param name="Inymd">입원일자</param>
     ''' <param name="giDup">건수중복</param>
     ''' <returns>True(변환성공), False(변환실패)</returns>
-    Function sclReadFromChart(osclR As smartCheckListRecord, Section As String, Ym As String, Week As String,
+    Function sclReadFromChart(ByRef osclR As smartCheckListRecord, Section As String, Ym As String, Week As String,
                               Saup As String, Weibgu As String, Chart As String, Yuhyung As String,
                               Jinchal As String, Symd As String, Eymd As String, ackGubun As String,
                               Inymd As String, giDup As Integer) As Boolean
@@ -326,8 +326,7 @@ Module modSmartCheckStructure
             Return False
         End If
 
-        ' osclR is declared without ByRef, so it is passed by value and this assignment changes
-        ' only the local copy. The Boolean result is the only thing the caller can rely on.
+        ' osclR is ByRef, so the caller receives the row that was read.
         osclR = sclReadFromRs(dt.Rows(0))
         dt.Dispose()
         dt = Nothing

@@ -1,5 +1,10 @@
 Module modSmartCheckWebService
 
+    ' The host sets both before any call: the WSDL every SOAP client loads, and the title of the
+    ' message boxes below.
+    Public gsWsdlFile As String
+    Public msgTitle As String
+
 #Region "스마트첵 웹서버 서비스"
 
 #Region "스마트첵 연동"
@@ -106,7 +111,8 @@ Module modSmartCheckWebService
 
     ''' <summary>
     ''' notMessage silences messages for this call only. A box appears only when both notMessage and
-    ''' nonMessage are False. Code 1 means the ID is already taken, and 0 means it is free.
+    ''' nonMessage are False. Code 1 means the ID is already taken, and 0 means it is free. retValue
+    ''' receives the service's answer code.
     ''' </summary>
     Function smartCheck_ID_Duplication_Check(sMemberKey As String, sID As String, Optional notMessage As Boolean = False, Optional ByRef retValue As Integer = 0) As Boolean
         Dim oSoapClient, ResObject As Object
@@ -117,6 +123,7 @@ Module modSmartCheckWebService
 
         ResObject = oSoapClient.ID_Duplication_Check(sMemberKey, sID)
         resCode = CInt(ResObject)
+        retValue = resCode
 
         oSoapClient = Nothing
 
@@ -212,6 +219,81 @@ Module modSmartCheckWebService
             Case 995
                 '   가입된 요양기관 정보가 존재하지 않음
                 If Not nonMessage Then MsgBox("가입된 요양기관 정보가 존재하지 않음", MsgBoxStyle.Information, msgTitle)
+                Return False
+            Case Else
+                If Not nonMessage Then MsgBox("SmartCheck WebService 오류", MsgBoxStyle.Information, msgTitle)
+                Return False
+        End Select
+
+    End Function
+
+    ''' <summary>
+    ''' Signs the hospital up with the service, or updates its record. Code 1 means the
+    ''' administrator ID is already taken.
+    ''' </summary>
+    Function smartCheck_Save_HospInfo(ohospR As hospitalRecord) As Boolean
+        Dim oSoapClient, ResObject As Object
+        Dim resCode As Integer
+
+        oSoapClient = CreateObject("MSSOAP.SoapClient30")
+        oSoapClient.MSSoapInit(gsWsdlFile)
+
+        With ohospR
+            ResObject = oSoapClient.Save_HospInfo(.sMemberKey, .sYkiho, .sID, .sPW, .sHospName, .sPostCode, .sAddress1, .sAddress2,
+                                                  .sDamdang, .sTel, .SFax, .sSubject, .sExceptionPham, .iPhysical_CNT)
+        End With
+        resCode = CInt(ResObject)
+
+        oSoapClient = Nothing
+
+        Select Case resCode
+            Case 0
+                Return True
+            Case 1
+                '   아이디 중복
+                If Not nonMessage Then MsgBox("아이디 중복", MsgBoxStyle.Information, msgTitle)
+                Return False
+            Case -3
+                If Not nonMessage Then MsgBox("sMemberKey 오류", MsgBoxStyle.Information, msgTitle)
+                Return False
+            Case Else
+                If Not nonMessage Then MsgBox("SmartCheck WebService 오류", MsgBoxStyle.Information, msgTitle)
+                Return False
+        End Select
+
+    End Function
+
+    ''' <summary>
+    ''' Registers a user of the hospital with the computer it runs on, or updates the user. Code 1
+    ''' means the ID belongs to someone else, and 999 that the hospital is not registered.
+    ''' </summary>
+    Function smartCheck_Save_UserInfo(ousrR As userStructure) As Boolean
+        Dim oSoapClient, ResObject As Object
+        Dim resCode As Integer
+
+        oSoapClient = CreateObject("MSSOAP.SoapClient30")
+        oSoapClient.MSSoapInit(gsWsdlFile)
+
+        With ousrR
+            ResObject = oSoapClient.Save_UserInfo(.sMemberKey, .sYkiho, .sUserID, .sUserPW, .sUserName, .sUserTel,
+                                                  .sUserMac, .sUserIp, .sUserComName)
+        End With
+        resCode = CInt(ResObject)
+
+        oSoapClient = Nothing
+
+        Select Case resCode
+            Case 0
+                Return True
+            Case 1
+                '   아이디 중복
+                If Not nonMessage Then MsgBox("아이디 중복", MsgBoxStyle.Information, msgTitle)
+                Return False
+            Case 999
+                If Not nonMessage Then MsgBox("가입되지 않은 회원병원", MsgBoxStyle.Information, msgTitle)
+                Return False
+            Case -3
+                If Not nonMessage Then MsgBox("sMemberKey 오류", MsgBoxStyle.Information, msgTitle)
                 Return False
             Case Else
                 If Not nonMessage Then MsgBox("SmartCheck WebService 오류", MsgBoxStyle.Information, msgTitle)
