@@ -44,6 +44,9 @@ Namespace Global.cspModCommon
         Public WKSREC(9) As wksRecord
         Public APPPATH As String = ""
         Public USERNAME As String = ""
+        ' The WSDL that every SmartCheck SOAP client loads, and the title of the library's message boxes.
+        Public gsWsdlFile As String = ""
+        Public msgTitle As String = ""
 
         ''' <summary>
         ''' Runs a query in the named database and returns its rows; the values fill the parameters @p0, @p1, ...

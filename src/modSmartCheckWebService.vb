@@ -1,10 +1,5 @@
 Module modSmartCheckWebService
 
-    ' The host sets both before any call: the WSDL every SOAP client loads, and the title of the
-    ' message boxes below.
-    Public gsWsdlFile As String
-    Public msgTitle As String
-
 #Region "스마트첵 웹서버 서비스"
 
 #Region "스마트첵 연동"

@@ -35,11 +35,15 @@ Public Module TestHost
         WKSREC(1) = New modCommon.wksRecord With {.Yoyangno = ykiho, .SangHo = "테스트의원", .PostNo = "123-456", .Address = "서울시 중구",
             .Daepyo = "홍길동", .TelNo = "02-123-4567", .FaxNo = "02-123-4568", .Boho = "", .ChungName = "김청구", .ChungJuminNo = "7001011234567",
             .kSetup1 = "", .kSetup10 = ""}
-        APPPATH = Path.Combine(Path.GetTempPath(), "valneZoTests")
+        APPPATH = Path.Combine(Path.GetTempPath(), "valneZoTests-" & DBName)
         USERNAME = User.ID
+        gsWsdlFile = "SmartCheck.wsdl"
+        msgTitle = "valneZo"
+        ' The engine stand-in keeps its exclusion lists in this folder; the check result goes beside the program.
+        If Directory.Exists(APPPATH) Then Directory.Delete(APPPATH, True)
         Directory.CreateDirectory(Path.Combine(APPPATH, "temp"))
-        valneZo.modSmartCheckWebService.gsWsdlFile = "SmartCheck.wsdl"
-        valneZo.modSmartCheckWebService.msgTitle = "valneZo"
+        Directory.CreateDirectory(Path.Combine(Application.StartupPath, "temp"))
+        Environment.SetEnvironmentVariable("SCHECK_STATE_DIR", APPPATH)
         valneZo.modSmartCheck.nonMessage = False
 
         For Each statement As String In File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "schema.sql")).Split({";" & vbLf}, StringSplitOptions.RemoveEmptyEntries)
