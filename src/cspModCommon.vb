@@ -171,7 +171,8 @@ Namespace Global.cspModCommon
         End Sub
 
         ''' <summary>
-        ''' The selected item's value ("" when none); setting it selects the item with that value, Nothing clears the selection.
+        ''' The selected item's value ("" when none); setting it selects the item with that value (spaces around it aside, as in a
+        ''' code cut from an item's text), Nothing clears the selection.
         ''' </summary>
         Public Shared Property SelectedValue(ByVal cmb As ComboBox, ByVal index As Integer) As String
             Get
@@ -184,7 +185,7 @@ Namespace Global.cspModCommon
                 If value Is Nothing Then Return
                 For i As Integer = 0 To cmb.Items.Count - 1
                     Dim item As comboItem = TryCast(cmb.Items(i), comboItem)
-                    If item IsNot Nothing AndAlso item.Value = value Then
+                    If item IsNot Nothing AndAlso item.Value = Trim(value) Then
                         cmb.SelectedIndex = i
                         Return
                     End If
