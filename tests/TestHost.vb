@@ -55,6 +55,8 @@ Public Module TestHost
 
         Messages.Clear()
         steps.Clear()
+        ' The last test's driver may still be running (its last step ended the test); two would run steps twice as fast.
+        If driver IsNot Nothing Then driver.Dispose()
         driver = New Windows.Forms.Timer With {.Interval = 50}
         AddHandler driver.Tick, AddressOf driverTick
         deadline = Now.AddSeconds(60)
