@@ -2,19 +2,19 @@
 -- Part 1: the tables valneZo creates itself with TableCreate. These are smartcheckbase, smartchecklist,
 -- smartcheckresult and roicheckresult, plus pcheckrslt for modPreCheck, which the outside pre-check
 -- library fills.
--- Part 2: the host program's tables that valneZo reads or writes. Only the columns valneZo uses are listed.
+-- Part 2: the tables of the host program that valneZo reads or writes. Only the columns valneZo uses are listed.
 -- The claim tables gi, gs, gn, ge, gc and gt are templates. The host copies each one per claim set with
 -- CREATE TABLE <name><suffix> LIKE <name>, and valneZo names them with that suffix (dbGFile).
 -- Text columns are VARCHAR/TEXT with default '' (dates are 'yyyyMMdd' strings). Amounts and counts are
 -- numeric, NOT NULL, default 0.
--- No table options are given, so each table takes the database's character set. Create the database
+-- No table options are given, so each table takes the character set of the database. Create the database
 -- with CHARACTER SET utf8mb4.
 -- Each statement ends with a closing parenthesis and a semicolon at the end of its line, and no other
 -- semicolon is used. TableCreate finds one table by the text "CREATE TABLE IF NOT EXISTS <name>"
 -- and runs that statement.
 
 -- ---------------------------------------------------------------------------------------------
--- Part 1: valneZo's own tables
+-- Part 1: the tables that belong to valneZo
 -- ---------------------------------------------------------------------------------------------
 
 -- Detail panes of one check code (task id). scb_sgbn: 1 diseases, 2 codes, 3 reason lines, 4 form advice.
@@ -121,7 +121,7 @@ CREATE TABLE IF NOT EXISTS pcheckrslt (
 );
 
 -- ---------------------------------------------------------------------------------------------
--- Part 2: the host program's tables
+-- Part 2: the tables of the host program
 -- ---------------------------------------------------------------------------------------------
 
 -- Settings, one value per (kwamok, no). Kwamok is a site code or '00'.
@@ -192,7 +192,7 @@ CREATE TABLE IF NOT EXISTS jaeryo (
     PRIMARY KEY (ij_code, ij_ymd)
 );
 
--- The hospital's own codes (ys_code) and their names.
+-- The codes the hospital uses itself (ys_code) and their names.
 CREATE TABLE IF NOT EXISTS yj (
     ys_code VARCHAR(20) NOT NULL DEFAULT '',
     jk_kormyung VARCHAR(300) NOT NULL DEFAULT '',
@@ -329,7 +329,7 @@ CREATE TABLE IF NOT EXISTS gi (
     PRIMARY KEY (gi_week, gi_saup, gi_weibgu, gi_chart, gi_yuhyung, gi_ackgubun, gi_inymd, gi_dup)
 );
 
--- Diagnoses of a claim (template of gs<suffix>). gs_gidup is the claim's gi_dup.
+-- Diagnoses of a claim (template of gs<suffix>). gs_gidup is gi_dup of the claim.
 -- The row with gs_dup = 1 is the main diagnosis.
 CREATE TABLE IF NOT EXISTS gs (
     gs_week VARCHAR(2) NOT NULL DEFAULT '',

@@ -78,6 +78,7 @@ Namespace FarPoint.Win.Spread
             End Get
             Set(value As Integer)
                 Grid.RowCount = value
+                mColumns.Sync()
             End Set
         End Property
 
