@@ -30,6 +30,14 @@ Partial Class frmROICheckResult
         Dim FpSpread6_Sheet1_Source As FarPoint.Win.Spread.CellType.TextCellType = New FarPoint.Win.Spread.CellType.TextCellType()
         Dim FpSpread7_Sheet1_Source As FarPoint.Win.Spread.CellType.TextCellType = New FarPoint.Win.Spread.CellType.TextCellType()
         Dim FpSpread8_Sheet1_Source As FarPoint.Win.Spread.CellType.TextCellType = New FarPoint.Win.Spread.CellType.TextCellType()
+        Dim FpSpread9_Sheet1_Source As FarPoint.Win.Spread.CellType.TextCellType = New FarPoint.Win.Spread.CellType.TextCellType()
+        Dim FpSpread10_Sheet1_Source As FarPoint.Win.Spread.CellType.TextCellType = New FarPoint.Win.Spread.CellType.TextCellType()
+        Dim FpSpread11_Sheet1_Source As FarPoint.Win.Spread.CellType.TextCellType = New FarPoint.Win.Spread.CellType.TextCellType()
+        Dim FpSpread12_Sheet1_Source As FarPoint.Win.Spread.CellType.TextCellType = New FarPoint.Win.Spread.CellType.TextCellType()
+        Dim FpSpread13_Sheet1_Source As FarPoint.Win.Spread.CellType.TextCellType = New FarPoint.Win.Spread.CellType.TextCellType()
+        Dim FpSpread14_Sheet1_Source As FarPoint.Win.Spread.CellType.TextCellType = New FarPoint.Win.Spread.CellType.TextCellType()
+        Dim FpSpread15_Sheet1_Source As FarPoint.Win.Spread.CellType.TextCellType = New FarPoint.Win.Spread.CellType.TextCellType()
+        Dim FpSpread16_Sheet1_Source As FarPoint.Win.Spread.CellType.TextCellType = New FarPoint.Win.Spread.CellType.TextCellType()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmROICheckResult))
         Me.pnlTop = New DevComponents.DotNetBar.PanelEx()
         Me.btnExceptList = New DevComponents.DotNetBar.ButtonX()
@@ -42,6 +50,8 @@ Partial Class frmROICheckResult
         Me.pnlBottom = New DevComponents.DotNetBar.PanelEx()
         Me.sprDisease = New FarPoint.Win.Spread.FpSpread()
         Me.sprDisease_Sheet1 = New FarPoint.Win.Spread.SheetView()
+        Me.sprNeed = New FarPoint.Win.Spread.FpSpread()
+        Me.sprNeed_Sheet1 = New FarPoint.Win.Spread.SheetView()
         Me.pnlCenter = New DevComponents.DotNetBar.PanelEx()
         Me.tabResult = New System.Windows.Forms.TabControl()
         Me.tabp1 = New System.Windows.Forms.TabPage()
@@ -56,6 +66,8 @@ Partial Class frmROICheckResult
         Me.pnlBottom.SuspendLayout()
         CType(Me.sprDisease, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.sprDisease_Sheet1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.sprNeed, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.sprNeed_Sheet1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.pnlCenter.SuspendLayout()
         Me.tabResult.SuspendLayout()
         Me.tabp1.SuspendLayout()
@@ -186,6 +198,7 @@ Partial Class frmROICheckResult
         Me.pnlBottom.CanvasColor = System.Drawing.SystemColors.Control
         Me.pnlBottom.ColorSchemeStyle = DevComponents.DotNetBar.eDotNetBarStyle.StyleManagerControlled
         Me.pnlBottom.Controls.Add(Me.sprDisease)
+        Me.pnlBottom.Controls.Add(Me.sprNeed)
         Me.pnlBottom.DisabledBackColor = System.Drawing.Color.Empty
         Me.pnlBottom.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.pnlBottom.Location = New System.Drawing.Point(0, 351)
@@ -208,7 +221,7 @@ Partial Class frmROICheckResult
         Me.sprDisease.Location = New System.Drawing.Point(0, 0)
         Me.sprDisease.Name = "sprDisease"
         Me.sprDisease.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.sprDisease_Sheet1})
-        Me.sprDisease.Size = New System.Drawing.Size(788, 266)
+        Me.sprDisease.Size = New System.Drawing.Size(394, 266)
         Me.sprDisease.TabIndex = 0
         '
         'sprDisease_Sheet1
@@ -285,6 +298,91 @@ Partial Class frmROICheckResult
         Me.sprDisease_Sheet1.Columns.Get(7).Width = 79.0!
         Me.sprDisease_Sheet1.RowHeader.Columns.Default.Resizable = False
         Me.sprDisease_Sheet1.ReferenceStyle = FarPoint.Win.Spread.Model.ReferenceStyle.A1
+        '
+        'sprNeed
+        '
+        Me.sprNeed.AccessibleDescription = "sprNeed, Sheet1, Row 0, Column 0, "
+        Me.sprNeed.Dock = System.Windows.Forms.DockStyle.Right
+        Me.sprNeed.Location = New System.Drawing.Point(394, 0)
+        Me.sprNeed.Name = "sprNeed"
+        Me.sprNeed.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.sprNeed_Sheet1})
+        Me.sprNeed.Size = New System.Drawing.Size(394, 266)
+        Me.sprNeed.TabIndex = 1
+        '
+        'sprNeed_Sheet1
+        '
+        Me.sprNeed_Sheet1.Reset()
+        Me.sprNeed_Sheet1.SheetName = "Sheet1"
+        '  Formulas and custom names must be loaded with R1C1 reference style
+        Me.sprNeed_Sheet1.ReferenceStyle = FarPoint.Win.Spread.Model.ReferenceStyle.R1C1
+        Me.sprNeed_Sheet1.ColumnCount = 8
+        Me.sprNeed_Sheet1.RowCount = 0
+        Me.sprNeed_Sheet1.ColumnHeader.Cells.Get(0, 0).Value = "구분"
+        Me.sprNeed_Sheet1.ColumnHeader.Cells.Get(0, 1).Value = "종류"
+        Me.sprNeed_Sheet1.ColumnHeader.Cells.Get(0, 2).Value = "코드"
+        Me.sprNeed_Sheet1.ColumnHeader.Cells.Get(0, 3).Value = "시작일"
+        Me.sprNeed_Sheet1.ColumnHeader.Cells.Get(0, 4).Value = "종료일"
+        Me.sprNeed_Sheet1.ColumnHeader.Cells.Get(0, 5).Value = "인정"
+        Me.sprNeed_Sheet1.ColumnHeader.Cells.Get(0, 6).Value = "그룹"
+        Me.sprNeed_Sheet1.ColumnHeader.Cells.Get(0, 7).Value = "예외"
+        Me.sprNeed_Sheet1.Columns.Get(0).CellType = FpSpread9_Sheet1_Source
+        Me.sprNeed_Sheet1.Columns.Get(0).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.sprNeed_Sheet1.Columns.Get(0).Label = "구분"
+        Me.sprNeed_Sheet1.Columns.Get(0).Locked = True
+        Me.sprNeed_Sheet1.Columns.Get(0).Tag = "구분"
+        Me.sprNeed_Sheet1.Columns.Get(0).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.sprNeed_Sheet1.Columns.Get(0).Width = 32.0!
+        Me.sprNeed_Sheet1.Columns.Get(1).CellType = FpSpread10_Sheet1_Source
+        Me.sprNeed_Sheet1.Columns.Get(1).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.sprNeed_Sheet1.Columns.Get(1).Label = "종류"
+        Me.sprNeed_Sheet1.Columns.Get(1).Locked = True
+        Me.sprNeed_Sheet1.Columns.Get(1).Tag = "종류"
+        Me.sprNeed_Sheet1.Columns.Get(1).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.sprNeed_Sheet1.Columns.Get(1).Width = 32.0!
+        Me.sprNeed_Sheet1.Columns.Get(2).CellType = FpSpread11_Sheet1_Source
+        Me.sprNeed_Sheet1.Columns.Get(2).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left
+        Me.sprNeed_Sheet1.Columns.Get(2).Label = "코드"
+        Me.sprNeed_Sheet1.Columns.Get(2).Locked = True
+        Me.sprNeed_Sheet1.Columns.Get(2).Tag = "코드"
+        Me.sprNeed_Sheet1.Columns.Get(2).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.sprNeed_Sheet1.Columns.Get(2).Width = 69.0!
+        Me.sprNeed_Sheet1.Columns.Get(3).CellType = FpSpread12_Sheet1_Source
+        Me.sprNeed_Sheet1.Columns.Get(3).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.sprNeed_Sheet1.Columns.Get(3).Label = "시작일"
+        Me.sprNeed_Sheet1.Columns.Get(3).Locked = True
+        Me.sprNeed_Sheet1.Columns.Get(3).Tag = "시작일"
+        Me.sprNeed_Sheet1.Columns.Get(3).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.sprNeed_Sheet1.Columns.Get(3).Width = 79.0!
+        Me.sprNeed_Sheet1.Columns.Get(4).CellType = FpSpread13_Sheet1_Source
+        Me.sprNeed_Sheet1.Columns.Get(4).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.sprNeed_Sheet1.Columns.Get(4).Label = "종료일"
+        Me.sprNeed_Sheet1.Columns.Get(4).Locked = True
+        Me.sprNeed_Sheet1.Columns.Get(4).Tag = "종료일"
+        Me.sprNeed_Sheet1.Columns.Get(4).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.sprNeed_Sheet1.Columns.Get(4).Width = 79.0!
+        Me.sprNeed_Sheet1.Columns.Get(5).CellType = FpSpread14_Sheet1_Source
+        Me.sprNeed_Sheet1.Columns.Get(5).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.sprNeed_Sheet1.Columns.Get(5).Label = "인정"
+        Me.sprNeed_Sheet1.Columns.Get(5).Locked = True
+        Me.sprNeed_Sheet1.Columns.Get(5).Tag = "인정"
+        Me.sprNeed_Sheet1.Columns.Get(5).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.sprNeed_Sheet1.Columns.Get(5).Width = 73.0!
+        Me.sprNeed_Sheet1.Columns.Get(6).CellType = FpSpread15_Sheet1_Source
+        Me.sprNeed_Sheet1.Columns.Get(6).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.sprNeed_Sheet1.Columns.Get(6).Label = "그룹"
+        Me.sprNeed_Sheet1.Columns.Get(6).Locked = True
+        Me.sprNeed_Sheet1.Columns.Get(6).Tag = "그룹"
+        Me.sprNeed_Sheet1.Columns.Get(6).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.sprNeed_Sheet1.Columns.Get(6).Width = 49.0!
+        Me.sprNeed_Sheet1.Columns.Get(7).CellType = FpSpread16_Sheet1_Source
+        Me.sprNeed_Sheet1.Columns.Get(7).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
+        Me.sprNeed_Sheet1.Columns.Get(7).Label = "예외"
+        Me.sprNeed_Sheet1.Columns.Get(7).Locked = True
+        Me.sprNeed_Sheet1.Columns.Get(7).Tag = "예외"
+        Me.sprNeed_Sheet1.Columns.Get(7).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
+        Me.sprNeed_Sheet1.Columns.Get(7).Width = 79.0!
+        Me.sprNeed_Sheet1.RowHeader.Columns.Default.Resizable = False
+        Me.sprNeed_Sheet1.ReferenceStyle = FarPoint.Win.Spread.Model.ReferenceStyle.A1
         '
         'pnlCenter
         '
@@ -446,6 +544,8 @@ Partial Class frmROICheckResult
         Me.pnlBottom.ResumeLayout(False)
         CType(Me.sprDisease, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.sprDisease_Sheet1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.sprNeed, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.sprNeed_Sheet1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.pnlCenter.ResumeLayout(False)
         Me.tabResult.ResumeLayout(False)
         Me.tabp1.ResumeLayout(False)
@@ -461,6 +561,8 @@ Partial Class frmROICheckResult
     Friend WithEvents pnlCenter As DevComponents.DotNetBar.PanelEx
     Friend WithEvents sprDisease As FarPoint.Win.Spread.FpSpread
     Friend WithEvents sprDisease_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents sprNeed As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents sprNeed_Sheet1 As FarPoint.Win.Spread.SheetView
     Friend WithEvents tabResult As System.Windows.Forms.TabControl
     Friend WithEvents tabp1 As System.Windows.Forms.TabPage
     Friend WithEvents tabp2 As System.Windows.Forms.TabPage

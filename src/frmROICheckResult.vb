@@ -34,7 +34,8 @@ Public Class frmROICheckResult
         '상병
         If rbR.diseaseCount > 0 Then
             diseaseDisplay(rbR)
-        Else
+        ElseIf rbR.needCount < 1 Then
+            ' The need grid shares the bottom panel, so it is hidden only when both grids are empty.
             pnlBottom.Visible = False
         End If
 
@@ -106,8 +107,24 @@ Public Class frmROICheckResult
     End Sub
 
     Private Sub needDisplay(rbR As roiBaseRecord)
+        Dim rowCnt As Integer = 0
+        With sprNeed.ActiveSheet
+            .RowCount = rbR.needCount
 
+            ' rnsR is read from index 1 like rdsR, and the cells are shown as diseaseDisplay shows them.
+            For rowCnt = 1 To rbR.needCount
+                .Cells(rowCnt - 1, .Columns("구분").Index).Value = rbR.rnsR(rowCnt).ruleGubun
+                .Cells(rowCnt - 1, .Columns("종류").Index).Value = rbR.rnsR(rowCnt).Gubun
+                .Cells(rowCnt - 1, .Columns("코드").Index).Value = rbR.rnsR(rowCnt).Code
+                .Cells(rowCnt - 1, .Columns("시작일").Index).Value = Format(Val(rbR.rnsR(rowCnt).startDay), "0000-00-00")
+                .Cells(rowCnt - 1, .Columns("종료일").Index).Value = Format(Val(rbR.rnsR(rowCnt).endDay), "0000-00-00")
+                .Cells(rowCnt - 1, .Columns("인정").Index).Value = roiDiseaseBunryuNameSeek(rbR.rnsR(rowCnt).Bunryu)
+                .Cells(rowCnt - 1, .Columns("그룹").Index).Value = IIf(Trim(rbR.rnsR(rowCnt).Group) = "1", "그룹", "")
+                .Cells(rowCnt - 1, .Columns("예외").Index).Value = roiDiseaseExceptionNameSeek(rbR.rnsR(rowCnt).Exception)
+            Next rowCnt
+        End With
     End Sub
+
     Private Sub basisDisplay(rbR As roiBaseRecord)
         Dim basisCount As Integer = 0
         Dim focusNum As Integer = -1
