@@ -28,7 +28,7 @@ Module modSmartCheck
 	Public Declare Function Set_TimeOut Lib "SCHECK.dll" (ByVal TimeOut As Integer) As Integer
 	Public Declare Function Get_MACAddress Lib "SCHECK.dll" () As Integer
 
-	Public Declare Auto Function SendMessageStr Lib "user32" Alias "SendMessage" (ByVal hWnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As String) As Integer
+	Public Declare Auto Function SendMessageStr Lib "user32" Alias "SendMessage" (ByVal hWnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPTStr)> ByVal lParam As String) As Integer
 
 	Public Sub baseTableCreate()
 

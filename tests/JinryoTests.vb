@@ -45,11 +45,12 @@ Public Class JinryoTests
         Return New clsSmartCheck().smartCheckFromJinryo(User, 0, msg, "1", "1", "C001", "01", "J00", "20240105", "20240105", "20240105")
     End Function
 
-    ' A mouse click on a grid cell, as the grid turns it into CellClick (the clicked cell becomes the active one).
-    Private Sub click(ByVal spr As FpSpread, ByVal row As Integer, ByVal button As MouseButtons)
+    ' A mouse click on a grid cell, as the grid turns it into CellClick (the clicked cell becomes the active one), or with
+    ' Grid_MouseDoubleClick a double-click, as it turns that into CellDoubleClick.
+    Private Sub click(ByVal spr As FpSpread, ByVal row As Integer, ByVal button As MouseButtons, Optional ByVal handler As String = "Grid_MouseClick")
         Dim grid As DataGridView = spr.Controls.OfType(Of DataGridView).Single()
         Dim r As Rectangle = grid.GetCellDisplayRectangle(0, row, False)
-        GetType(FpSpread).GetMethod("Grid_MouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).
+        GetType(FpSpread).GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).
             Invoke(spr, {grid, New MouseEventArgs(button, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)})
     End Sub
 
@@ -65,7 +66,8 @@ Public Class JinryoTests
         SoapClient30.MarkPaid(ykiho)
         Exec("INSERT INTO wj (wj_chart, wj_suname) VALUES ('C001', '홍환자')")
         Exec("INSERT INTO yj (ys_code, jk_kormyung) VALUES ('AA154', '초진진찰료'), ('B0010', '재진진찰료')")
-        Exec("INSERT INTO sk (sk_code, sk_ymd, sk_kormyung) VALUES ('J24', '19000101', '급성 편도염')")
+        Exec("INSERT INTO sk (sk_code, sk_ymd, sk_kormyung) VALUES ('J24', '19000101', '급성 편도염, 상세불명')")
+        Exec("INSERT INTO suga (su_code, su_ymd, su_kormyung) VALUES ('AA154', '20000101', '초진진찰료')")
 
         Assert.True(check(message("AA154", "B0010")))
 
@@ -88,10 +90,15 @@ Public Class JinryoTests
 
             ' Clicking a result fills its four detail panes.
             click(frm.sprList, 0, MouseButtons.Left)
-            Assert.Equal("급성 편도염", Cell(frm.sprResult1, 0, "상병명"))
+            Assert.Equal("급성 편도염, 상세불명", Cell(frm.sprResult1, 0, "상병명"))
             Assert.Equal("AA154", Cell(frm.sprResult2, 0, "전산코드"))
             Assert.Contains("Code AA154 was claimed", frm.txtReason.Text)
             Assert.Equal("Check the claim line with code AA154", Cell(frm.sprResult3, 0, "해결방안"))
+
+            ' A double-click on a Korean disease or code name hands it to the host window, and the screen stays open.
+            click(frm.sprResult1, 0, MouseButtons.Left, "Grid_MouseDoubleClick")
+            click(frm.sprResult2, 0, MouseButtons.Left, "Grid_MouseDoubleClick")
+            Assert.True(frm.Visible)
 
             ' Excluding the second result takes it off the list; the exclusion list shows it and restores it.
             excludeMenu(frm.sprList, 1)
