@@ -1090,11 +1090,12 @@ Module modSmartCheck
 	End Function
 
 
-	'컴퓨터이름으로 아이피 검색 (찾을 수 없으면 "")
+	'컴퓨터이름으로 아이피 검색 (루프백 제외, 이 컴퓨터는 자기 이름으로 검색; 찾을 수 없으면 "")
 	Public Function ComputerIPSeek(ByVal sComName As String) As String
 		Try
+			If String.Equals(sComName, Net.Dns.GetHostName(), StringComparison.OrdinalIgnoreCase) Then sComName = Net.Dns.GetHostName()
 			For Each ipA As Net.IPAddress In Net.Dns.GetHostAddresses(sComName)
-				If ipA.AddressFamily = Net.Sockets.AddressFamily.InterNetwork Then Return ipA.ToString
+				If ipA.AddressFamily = Net.Sockets.AddressFamily.InterNetwork AndAlso Not Net.IPAddress.IsLoopback(ipA) Then Return ipA.ToString
 			Next
 		Catch ex As Exception
 		End Try

@@ -52,6 +52,7 @@ Public Class HospInfoTests
     <Fact>
     Public Sub UserScreenSavesListsAndDeletesAUser()
         Dim userID As String = "u" & ykiho
+        Exec("INSERT INTO computer (computer_name) VALUES (@p0)", Net.Dns.GetHostName())
         Assert.Equal(0, Soap().Save_HospInfo("406", ykiho, "a" & ykiho, "pw", "테스트의원", "123456", "서울", "", "홍길동", "", "", "0000", False, 0))
         Assert.True(SoapClient30.MarkPaid(ykiho))
         Dim rows As New List(Of String)
@@ -87,6 +88,18 @@ Public Class HospInfoTests
         Answer("Yes")
         OnForm(Of frmSmartCheckUserInfo)(Sub(frm)
                                              rows.Add(frm.sprList.Sheets(0).RowCount & "|" & Member("nurse"))
+                                             ' This machine, named as its combo holds it, with IP and MAC left blank.
+                                             frm.txtID.Text = "v" & ykiho
+                                             frm.txtPassword.Text = "secret"
+                                             frm.txtRePassword.Text = "secret"
+                                             frm.txtIDName.Text = "김간호"
+                                             frm.txtTel.Text = "010-1234-5678"
+                                             csCombo.SelectedValue(frm.cmbComputer, 0) = UCase(Net.Dns.GetHostName())
+                                             csCombo.SelectedValue(frm.cmbID, 0) = "NURSE"
+                                             Click(frm, frm.btnSave)
+                                         End Sub)
+        OnForm(Of frmSmartCheckUserInfo)(Sub(frm)
+                                             rows.Add(CStr(Query("SELECT CONCAT(computer_ip, '|', computer_etc2) FROM computer WHERE computer_name = @p0", Net.Dns.GetHostName()).Rows(0)(0)))
                                              frm.Close()
                                          End Sub)
 
@@ -100,6 +113,9 @@ Public Class HospInfoTests
         Assert.Equal("아이디(" & userID & ")를 삭제하시겠습니까?", Messages(1))
         Assert.Equal("0|||", rows(9))
         Assert.Equal(0, Soap().ID_Duplication_Check("406", userID))
+        Dim ip As Net.IPAddress = Nothing
+        Assert.True(Net.IPAddress.TryParse(Split(rows(10), "|")(0), ip) AndAlso ip.AddressFamily = Net.Sockets.AddressFamily.InterNetwork AndAlso Not Net.IPAddress.IsLoopback(ip), rows(10))
+        Assert.NotEqual("", Split(rows(10), "|")(1))
     End Sub
 
     <Fact>

@@ -121,19 +121,16 @@ Public Module TestHost
     End Function
 
     ''' <summary>
-    ''' Runs the first queued step once it can act; past the deadline it closes every open form so that no modal loop
-    ''' keeps a failed test waiting.
+    ''' Runs the first queued step once it can act; past the deadline it closes the open forms, the newest first and one a
+    ''' tick (a form under a message box closes only once the box has), so that no modal loop keeps a failed test waiting.
     ''' </summary>
     Private Sub driverTick(sender As Object, e As EventArgs)
         If Now > deadline Then
-            driver.Stop()
-            For Each frm As Form In openForms()
-                frm.Close()
-            Next
+            If openForms().Length = 0 Then driver.Stop() Else openForms().Last().Close()
             Return
         End If
         If steps.Count = 0 Then
-            driver.Stop()
+            If openForms().Length = 0 Then driver.Stop()
         ElseIf steps.Peek()() Then
             steps.Dequeue()
         End If
