@@ -63,10 +63,14 @@ Namespace Global.cspModCommon
         End Function
 
         ''' <summary>
-        ''' Runs a statement in the named database and returns the number of rows it changed.
+        ''' Runs a statement in the named database and returns the number of rows it changed; the values fill the parameters
+        ''' @p0, @p1, ...
         ''' </summary>
-        Public Function My_EXECUTE(ByVal con As MySqlConnection, ByVal sql As String, ByVal dbName As String) As Integer
+        Public Function My_EXECUTE(ByVal con As MySqlConnection, ByVal sql As String, ByVal dbName As String, ByVal ParamArray values() As Object) As Integer
             Using cmd As New MySqlCommand(sql, useDatabase(con, dbName))
+                For i As Integer = 0 To values.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, values(i))
+                Next
                 Return cmd.ExecuteNonQuery()
             End Using
         End Function

@@ -334,6 +334,8 @@ Public Class frmSmartCheckChartResult
 
 
         If e.Button = MouseButtons.Right Then
+            ' The menu of an earlier right-click is taken off first.
+            mbarSmartCheck.SetContextMenuEx(sprList, Nothing)
             With sprList.Sheets(0)
                 gubun = Strings.Left(Trim(.Cells(e.Row, .Columns("점검구분").Index).Value), 1)
                 ' The context menu is attached only for check types 1 to 6 that have an error code

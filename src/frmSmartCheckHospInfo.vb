@@ -47,7 +47,7 @@ Public Class frmSmartCheckHospInfo
         csCombo.ItemsAdd(Me.cmbKwamok, "0101 소화기내과", "0101")
         csCombo.ItemsAdd(Me.cmbKwamok, "0102 순환기내과", "0102")
         csCombo.ItemsAdd(Me.cmbKwamok, "0103 호흡기내과", "0103")
-        csCombo.ItemsAdd(Me.cmbKwamok, "0104 순환기내과", "0104")
+        csCombo.ItemsAdd(Me.cmbKwamok, "0104 내분비대사내과", "0104")
         csCombo.ItemsAdd(Me.cmbKwamok, "0105 신장내과", "0105")
         csCombo.ItemsAdd(Me.cmbKwamok, "0106 혈액종양내과", "0106")
         csCombo.ItemsAdd(Me.cmbKwamok, "0107 감염내과", "0107")
@@ -97,7 +97,8 @@ Public Class frmSmartCheckHospInfo
         Clear()
         hospitalInfoDisplay(hospR)
 
-        ' Cancel stays disabled unless the service reports this institution as already a member.
+        ' Sign stays enabled and Cancel disabled unless the service reports this institution as already a member.
+        btnSign.Enabled = True
         btnCancel.Enabled = False
         '일단 가입되었는지 확인한다.
         If modSmartCheckWebService.smartCheck_Hospital_Member(hospR.sMemberKey, hospR.sYkiho) = True Then

@@ -44,6 +44,9 @@ Public Class frmSmartCheckUserInfo
 
         tmpFrmObj = Nothing
 
+        '병원정보 구조체를 다시 설정 (선택된 사업자, 가입화면에서 바뀐 정보)
+        hospitalInfoSetting(hospR, Saup, True)
+
         '가입상태 확인
         If smartCheck_Hospital_Member(hospR.sMemberKey, hospR.sYkiho) = False Then Return False
 

@@ -48,7 +48,7 @@ Module modPreCheck
             sSql += " AND gi_week = '" & Week & "' "
         End If
         Dim oDS As DataTable = My_SELECT(myCon, sSql, gdbName)
-        If oDS.Rows.Count < 1 Then nRtn = 1 Else nRtn = Val(Trim(oDS.Rows(0)("maxilyun") & "")) + 1
+        If oDS.Rows.Count < 1 Then nRtn = 1 Else nRtn = Val(Right(Trim(oDS.Rows(0)("maxilyun") & ""), 5)) + 1
         oDS.Dispose()
         oDS = Nothing
         Return nRtn
@@ -133,7 +133,8 @@ Module modPreCheck
         sSql += vbCrLf & " AND gt_sutak >= '" & Mid(Yuhyung, 2, 1) & "0' "
         sSql += vbCrLf & " AND gt_sutak <= '" & Mid(Yuhyung, 2, 1) & "1' "
         oDs = My_SELECT(myCon, sSql, gdbName)
-        If oDs.Rows.Count = 0 Then
+        ' With no gt row the sums still come back as one row of NULLs.
+        If oDs.Rows.Count = 0 OrElse IsDBNull(oDs.Rows(0)("gtcnt")) Then
             oDs.Dispose()
             oDs = Nothing
             Msg("조건에 맞는 검색자료가 없습니다.!!")

@@ -395,6 +395,7 @@ Module modROICheck
             stdoutString = p.ExitCode
         End If
 
+        p.Dispose()
         Return stdoutString
     End Function
 
@@ -486,8 +487,8 @@ Module modROICheck
         cmdString = "/args=ROICheck" & " """ & checkFile & """" & " " & notHidden & " " & batchCheck & " " & roiSave & " " & notMessage & " """ & Title & """"
         processStart(roiR.roiFile, cmdString, roiR.ROIDir, True)
 
-        ' Passing 0 makes this wait without a limit until the tool writes ROICheck.txt.
-        If Not fileExistChecking(roiR.roiCheckFile, 0) Then
+        ' This waits at most about five minutes (600 × 500 ms) for the tool to write ROICheck.txt.
+        If Not fileExistChecking(roiR.roiCheckFile, 600) Then
             MsgBox("숨메디텍 사전점검작업이 실패하였습니다.!!", MsgBoxStyle.Information, "예 시 정 보 (주)")
             Return False
         End If
@@ -629,7 +630,9 @@ Module modROICheck
 
                 Do
                     ' A ServiceController caches Status until refreshed, so a new one is created
-                    ' on each poll. There is no timeout: this loops until the state is reached.
+                    ' on each poll, the previous one disposed. There is no timeout: this loops until
+                    ' the state is reached.
+                    runningService.Dispose()
                     runningService = New ServiceProcess.ServiceController(svcName)
 
                     runningStatus = True
@@ -647,6 +650,7 @@ Module modROICheck
                 runningService.Stop()
 
                 Do
+                    runningService.Dispose()
                     runningService = New ServiceProcess.ServiceController(svcName)
 
                     runningStatus = False
@@ -664,6 +668,7 @@ Module modROICheck
             runningService.Start()
 
             Do
+                runningService.Dispose()
                 runningService = New ServiceProcess.ServiceController(svcName)
 
                 runningStatus = True
@@ -677,6 +682,7 @@ Module modROICheck
             Loop
         End If
 
+        runningService.Dispose()
         runningService = New ServiceProcess.ServiceController(svcName)
 
         If runningService.Status <> ServiceProcess.ServiceControllerStatus.Running Then
@@ -701,7 +707,7 @@ Module modROICheck
         cmdString = "/args=ROIBase" & " " & msgCode
         processStart(roiR.roiFile, cmdString, roiR.ROIDir)
 
-        If Not fileExistChecking(cFile, 0) Then
+        If Not fileExistChecking(cFile, 600) Then
             MsgBox("숨메디텍 사전점검작업이 실패하였습니다.!!", MsgBoxStyle.Information, "예 시 정 보 (주)")
             Return False
         End If
@@ -814,7 +820,7 @@ Module modROICheck
         cmdString = "/args=SetExcept" & " " & expGubun & " " & msgCode
         processStart(roiR.roiFile, cmdString, roiR.ROIDir)
 
-        If Not fileExistChecking(cFile, 0) Then
+        If Not fileExistChecking(cFile, 600) Then
             MsgBox("숨메디텍 사전점검작업이 실패하였습니다.!!", MsgBoxStyle.Information, "예 시 정 보 (주)")
             Return False
         End If
@@ -863,7 +869,7 @@ Module modROICheck
         cmdString = "/args=GetExcept"
         processStart(roiR.roiFile, cmdString, roiR.ROIDir)
 
-        If Not fileExistChecking(cFile, 0) Then
+        If Not fileExistChecking(cFile, 600) Then
             MsgBox("숨메디텍 사전점검작업이 실패하였습니다.!!", MsgBoxStyle.Information, "예 시 정 보 (주)")
             Return False
         End If

@@ -345,7 +345,7 @@ Module modSmartCheck
 
 	End Function
 
-	Public Function smartCheckStart(pHandle As Integer, ByVal preCheckMessage As String, ByVal Saup As String, ByVal Weibgu As String, ByVal Chart As String, ByVal Yuhyung As String, ByVal Jinchal As String, ByVal Ibymd As String, ByVal Symd As String, ByVal Eymd As String, Optional ByVal Section As String = "", Optional ByVal Ym As String = "", Optional ByVal Week As String = "", Optional ByVal ackGubun As String = "", Optional ByVal Inymd As String = "", Optional ByVal giDup As Integer = 0, Optional fromJinryo As Boolean = False, Optional notResultAdd As Boolean = False) As Boolean
+	Public Function smartCheckStart(pHandle As Integer, ByVal preCheckMessage As String, ByVal Saup As String, ByVal Weibgu As String, ByVal Chart As String, ByVal Yuhyung As String, ByVal Jinchal As String, ByVal Ibymd As String, ByVal Symd As String, ByVal Eymd As String, Optional ByVal Section As String = "", Optional ByVal Ym As String = "", Optional ByVal Week As String = "", Optional ByVal ackGubun As String = "", Optional ByVal Inymd As String = "", Optional ByVal giDup As Integer = 0, Optional fromJinryo As Boolean = False, Optional ByRef notResultAdd As Boolean = False) As Boolean
 
 		Dim sclR As New smartCheckListRecord
 		Dim ohospR As New hospitalRecord
@@ -435,7 +435,7 @@ Module modSmartCheck
 
 	End Function
 
-	Public Function resultFormShow(ohospR As hospitalRecord, ousrR As userStructure, osclR As smartCheckListRecord, Optional fromJinryo As Boolean = False, Optional notResultAdd As Boolean = False) As Boolean
+	Public Function resultFormShow(ohospR As hospitalRecord, ousrR As userStructure, osclR As smartCheckListRecord, Optional fromJinryo As Boolean = False, Optional ByRef notResultAdd As Boolean = False) As Boolean
 		Dim sh As String
 		Dim su As String
 		Dim sc As String
@@ -528,10 +528,10 @@ Module modSmartCheck
 			sSql = sSql & " scl_suname, scl_sdata, scl_check, scl_indate, scl_inuser, scl_update, scl_upuser, scl_etc1, scl_etc2, scl_etc3, scl_etc4, scl_etc5 ) "
 			sSql = sSql & " VALUES ( "
 			sSql = sSql & " " & sclR.Auto & ", '" & sclR.Section & "', '" & sclR.Ym & "', '" & sclR.Week & "', '" & sclR.Saup & "', '" & sclR.Weibgu & "', '" & sclR.Chart & "', '" & sclR.Yuhyung & "', '" & sclR.Jinchal & "', '" & sclR.Symd & "', '" & sclR.Eymd & "', "
-			sSql = sSql & " '" & sclR.ackGubun & "', '" & sclR.Inymd & "', " & sclR.giDup & ", '" & sclR.mIlyun & "', '" & sclR.Ibymd & "', '" & sclR.Suname & "', '" & sclR.sData & "', '" & sclR.Check & "', DATE_FORMAT(now(),'%Y%m%d%H%i%s'), '" & susrR.ID & "', "
+			sSql = sSql & " '" & sclR.ackGubun & "', '" & sclR.Inymd & "', " & sclR.giDup & ", '" & sclR.mIlyun & "', '" & sclR.Ibymd & "', @p0, @p1, '" & sclR.Check & "', DATE_FORMAT(now(),'%Y%m%d%H%i%s'), '" & susrR.ID & "', "
 			sSql = sSql & " '', '', '', '', '', '', '' ) "
 
-			My_EXECUTE(myCon, sSql, WSREC.DBDir)
+			My_EXECUTE(myCon, sSql, WSREC.DBDir, sclR.Suname, sclR.sData)
 
 			sclR.Auto = sclAutoSeek(sclR.Section, sclR.Saup, sclR.Weibgu, sclR.Chart, sclR.Yuhyung, sclR.Jinchal, sclR.Symd, sclR.Eymd, sclR.Ym, sclR.Week, sclR.ackGubun, sclR.Inymd, sclR.giDup)
 
@@ -547,14 +547,14 @@ Module modSmartCheck
 			sSql = sSql & " scl_eymd = '" & sclR.Eymd & "', "
 
 			sSql = sSql & " scl_ibymd = '" & sclR.Ibymd & "', "
-			sSql = sSql & " scl_sdata = '" & sclR.sData & "', "
+			sSql = sSql & " scl_sdata = @p0, "
 			sSql = sSql & " scl_check = '" & sclR.Check & "', "
 
 			sSql = sSql & " scl_update = DATE_FORMAT(now(),'%Y%m%d%H%i%s'), "
 			sSql = sSql & " scl_upuser = '" & USERNAME & "' "
 			sSql = sSql & " WHERE scl_auto = " & sclR.Auto & " "
 
-			My_EXECUTE(myCon, sSql, WSREC.DBDir)
+			My_EXECUTE(myCon, sSql, WSREC.DBDir, sclR.sData)
 
 		End If
 
@@ -565,6 +565,7 @@ Module modSmartCheck
 		Dim scrR As New smartCheckResultRecord
 
 		Dim iSeq As Integer = 0
+		Dim bStopped As Boolean = False
 		Dim fr As New StreamReader(sresultPath, System.Text.Encoding.GetEncoding("ks_c_5601-1987"))
 
 		Dim iCount As Integer = System.IO.File.ReadAllLines(sresultPath).Length
@@ -581,7 +582,9 @@ Module modSmartCheck
 				scrR = resultToType(strOneLine, sclR.Section)
 			End If
 
-			scrR.Chart = sclR.Chart
+			' A read line of a single check (it has a check code) takes the list's chart; a batch line keeps its own,
+			' and a line that could not be read has none and is skipped.
+			If Not batchCheck AndAlso Trim(scrR.errorCode) <> "" Then scrR.Chart = sclR.Chart
 			If Trim(scrR.Chart) <> "" Then
 				iSeq = iSeq + 1
 				scrR.sclAuto = sclR.Auto
@@ -589,6 +592,7 @@ Module modSmartCheck
 				Call scrTableInsert(scrR)
 
 				If resultDetailSeek(ousrR, scrR.errorCode) = False Then
+					bStopped = True
 					Exit Do
 				End If
 			End If
@@ -597,7 +601,7 @@ Module modSmartCheck
 		fr.Close()
 		fr = Nothing
 
-		resultCheck = True
+		resultCheck = Not bStopped
 
 	End Function
 

@@ -608,7 +608,7 @@ Module modSmartCheckStructure
             Case "0103"
                 Return "0103 호흡기내과"
             Case "0104"
-                Return "0104 순환기내과"
+                Return "0104 내분비대사내과"
             Case "0105"
                 Return "0105 신장내과"
             Case "0106"

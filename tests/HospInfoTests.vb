@@ -122,6 +122,10 @@ Public Class HospInfoTests
     Public Sub NonMemberSignsUpOnTheHospitalScreenFirstAndCancels()
         Dim adminID As String = "a" & ykiho
         Dim seen As New List(Of String)
+        ' A second site, never signed up.
+        Exec("INSERT INTO doctor (doctor_saup, doctor_kwamok, doctor_ymd, doctor_jungji) VALUES ('2', '01', '20000101', '')")
+        WKSREC(2) = WKSREC(1)
+        WKSREC(2).Yoyangno = "8" & Mid(ykiho, 2)
 
         Answer("OK")        ' the user screen finds the hospital not signed up
         Answer("OK")        ' so does the hospital screen as it opens
@@ -136,9 +140,24 @@ Public Class HospInfoTests
         OnForm(Of frmSmartCheckHospInfo)(Sub(frm)
                                              seen.Add(frm.btnSign.Enabled & "|" & frm.btnCancel.Enabled & "|" & Setup("081") & "|" & Setup("082") & "|" & Setup("083") & "|" & Soap().Hospital_Member("406", ykiho))
                                              SoapClient30.MarkPaid(ykiho)
+                                             frm.BeginInvoke(New Action(Sub() csCombo.SelectedValue(frm.cmbSaup, 0) = "2"))
+                                         End Sub)
+        Answer("OK")        ' switching to site 2, which is no member
+        OnForm(Of frmSmartCheckHospInfo)(Sub(frm)
+                                             seen.Add(frm.btnSign.Enabled & "|" & frm.btnCancel.Enabled)
                                              frm.Close()
                                          End Sub)
-        OnForm(Of frmSmartCheckUserInfo)(Sub(frm) Click(frm, frm.btnHosInfo))
+        OnForm(Of frmSmartCheckUserInfo)(Sub(frm)
+                                             csCombo.SelectedValue(frm.cmbSaup, 0) = "2"
+                                             Click(frm, frm.btnHosInfo)
+                                         End Sub)
+        Answer("OK")        ' the hospital screen of site 2 opens
+        OnForm(Of frmSmartCheckHospInfo)(Sub(frm) frm.Close())
+        Answer("OK")        ' back on the user screen, the membership is asked of site 2
+        OnForm(Of frmSmartCheckUserInfo)(Sub(frm)
+                                             csCombo.SelectedValue(frm.cmbSaup, 0) = "1"
+                                             Click(frm, frm.btnHosInfo)
+                                         End Sub)
         OnForm(Of frmSmartCheckHospInfo)(Sub(frm)
                                              seen.Add(frm.txtID.Text & "|" & frm.cmbKwamok.Text & "|" & frm.btnSign.Enabled & "|" & frm.btnCancel.Enabled)
                                              frm.btnCancel.PerformClick()
@@ -150,8 +169,8 @@ Public Class HospInfoTests
 
         Assert.True(New clsSmartCheck().smartCheckHospInfo(User))
 
-        Assert.Equal({"미 가입된 회원 병원", "미 가입된 회원 병원", "미 가입된 회원 병원", "미 가입된 회원 병원"}, Messages)
-        Assert.Equal({"False|True|" & adminID & "|adminpw|2300|2", adminID & "|2300 가정의학과|False|True", "True|False||||1"}, seen)
+        Assert.Equal(Enumerable.Repeat("미 가입된 회원 병원", 7), Messages)
+        Assert.Equal({"False|True|" & adminID & "|adminpw|2300|2", "True|False", adminID & "|2300 가정의학과|False|True", "True|False||||1"}, seen)
     End Sub
 
     <Fact>

@@ -64,7 +64,7 @@ Public Class JinryoTests
     Public Sub ChecksTheMessageAndDrivesTheResultsScreens()
         signUp()
         SoapClient30.MarkPaid(ykiho)
-        Exec("INSERT INTO wj (wj_chart, wj_suname) VALUES ('C001', '홍환자')")
+        Exec("INSERT INTO wj (wj_chart, wj_suname) VALUES ('C001', @p0)", "O'Neil 홍")
         Exec("INSERT INTO yj (ys_code, jk_kormyung) VALUES ('AA154', '초진진찰료'), ('B0010', '재진진찰료')")
         Exec("INSERT INTO sk (sk_code, sk_ymd, sk_kormyung) VALUES ('J24', '19000101', '급성 편도염, 상세불명')")
         Exec("INSERT INTO suga (su_code, su_ymd, su_kormyung) VALUES ('AA154', '20000101', '초진진찰료')")
@@ -73,7 +73,7 @@ Public Class JinryoTests
 
         Dim list As DataTable = Query("SELECT * FROM smartchecklist")
         Assert.Equal(1, list.Rows.Count)
-        Assert.Equal("홍환자", list.Rows(0)!scl_suname)
+        Assert.Equal("O'Neil 홍", list.Rows(0)!scl_suname)
         Dim results As DataTable = Query("SELECT * FROM smartcheckresult WHERE scr_sclauto = @p0 ORDER BY scr_seq", list.Rows(0)!scl_auto)
         Assert.Equal({"SCAA154", "SCB0010"}, results.Rows.Cast(Of DataRow).Select(Function(r) CStr(r!scr_errorcode)))
         Assert.Equal(4, Query("SELECT DISTINCT scb_sgbn FROM smartcheckbase WHERE scb_taskid = 'SCAA154'").Rows.Count)
@@ -123,6 +123,16 @@ Public Class JinryoTests
         Finally
             frm.Close()
         End Try
+
+        ' A line of the engine's result file that cannot be read (a blank one) stores no result, with the messages silenced
+        ' as in a batch.
+        Dim resultFile As String = IO.Path.Combine(APPPATH, "temp", "result.txt")
+        IO.File.WriteAllText(resultFile, "1||1|1|AA154|AA154|20240105|SCAA154|Code AA154|N|3" & vbCrLf & vbCrLf)
+        Dim noUser As New userStructure
+        noUser.Initialize()
+        modSmartCheck.nonMessage = True
+        Assert.True(resultCheck(New smartCheckListRecord With {.Auto = 99, .Chart = "C001"}, noUser, resultFile))
+        Assert.Equal(1, Query("SELECT * FROM smartcheckresult WHERE scr_sclauto = 99").Rows.Count)
     End Sub
 
     <Fact>

@@ -140,6 +140,13 @@ Public Class ROITests
         Assert.Equal("||", status("1", "0003"))
         Assert.Equal("old|old|9", status("2", "0001"))
         Assert.Empty(Query("SELECT * FROM roicheckresult").Rows)
+
+        ' A week with no gt row has no header: the job says so and writes no claim file.
+        File.Delete(ghpFile)
+        Answer("OK")
+        Assert.False(New clsROICheck().ROICheckFromBatch(User, 0, DBName, "", "B", "202401", "2", "1", "1", "04"))
+        Assert.Equal("조건에 맞는 검색자료가 없습니다.!!", Messages.Last())
+        Assert.False(File.Exists(ghpFile))
     End Sub
 
     Private Function ghpLines() As String()
