@@ -171,6 +171,12 @@ Public Class HospInfoTests
 
         Assert.Equal(Enumerable.Repeat("미 가입된 회원 병원", 7), Messages)
         Assert.Equal({"False|True|" & adminID & "|adminpw|2300|2", "True|False", adminID & "|2300 가정의학과|False|True", "True|False||||1"}, seen)
+
+        ' Asked for the 'all' item, the site combo lists it first and selects it.
+        Using cmb As New DevComponents.DotNetBar.Controls.ComboBoxEx
+            Assert.True(modSmartCheck.saupComboSet(cmb, , True))
+            Assert.Equal("00|00 전체|1 사업자|2 사업자", csCombo.SelectedValue(cmb, 0) & "|" & String.Join("|", cmb.Items.Cast(Of Object)))
+        End Using
     End Sub
 
     <Fact>
