@@ -9,7 +9,7 @@ Imports valneZo.modEDIStructure
 Module modPreCheck
     Declare Ansi Function OrderCheckGen Lib "PreCheckOrderCheck.dll" (pHandle As Integer, pVersion As String, pData As String) As String
     Declare Ansi Function PrevResult Lib "PreCheckOrderCheck.dll" (pHandle As Integer) As String
-    Declare Ansi Function PrevReClearOrderChecksult Lib "PreCheckOrderCheck.dll" () As Object
+    Declare Ansi Function ClearOrderCheck Lib "PreCheckOrderCheck.dll" () As Object
     Declare Ansi Sub CheckRequest Lib "PreCheckOrderCheck.dll" (pHandle As Integer, pFilePath As String)
     Declare Ansi Sub CheckRequestEach Lib "PreCheckOrderCheck.dll" (pHandle As Integer, pFilePath As String)
     Declare Ansi Function GetRuleDetail Lib "PreCheckOrderCheck.dll" (pHandle As Integer, pPrevHandle As Integer, pRuleID As String, pMessageNo As String, pDate As String) As Integer
