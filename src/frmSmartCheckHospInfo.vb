@@ -208,8 +208,8 @@ Public Class frmSmartCheckHospInfo
             Exit Function
         End If
 
-        Dim oRePasswrod As String = Trim(txtRePassword.Text)
-        If Trim(oRePasswrod) = "" Then
+        Dim oRePassword As String = Trim(txtRePassword.Text)
+        If Trim(oRePassword) = "" Then
             MsgBox("패스워드 확인을 입력하세요.!!", MsgBoxStyle.Information, "가 나 다 시 스 템 (주)")
             Exit Function
         End If
@@ -254,7 +254,7 @@ Public Class frmSmartCheckHospInfo
         End If
 
         ' Both entries are trimmed, so spaces around either password do not cause a mismatch.
-        If Trim(oHosp.sPW) <> Trim(oRePasswrod) Then
+        If Trim(oHosp.sPW) <> Trim(oRePassword) Then
             MsgBox("관리자 패스워드와 패스워드 확인 서로 다릅니다.!!", MsgBoxStyle.Information, "가 나 다 시 스 템 (주)")
             Exit Function
         End If

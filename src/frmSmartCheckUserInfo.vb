@@ -19,10 +19,10 @@ Public Class frmSmartCheckUserInfo
         userComboSet(cmbID)
 
         '선택된 사업자로 병원정보 구조체 설정
-        Dim Sakun As String = csCombo.SelectedValue(cmbSaup, 0)
-        If hospitalInfoSetting(hospR, Sakun, False) = False Then
+        Dim Saup As String = csCombo.SelectedValue(cmbSaup, 0)
+        If hospitalInfoSetting(hospR, Saup, False) = False Then
             '병원정보 구조체를 설정할 수 없을 경우 가입상태 확인
-            If hospInfoShow(Sakun) = False Then Return False
+            If hospInfoShow(Saup) = False Then Return False
         End If
 
 
@@ -76,7 +76,7 @@ Public Class frmSmartCheckUserInfo
 
         Dim objXml As New XmlDocument
         Dim objXmlNodes As XmlNodeList
-        Dim delUsrStr As New userStructure
+        Dim oUsr As New userStructure
 
         objXmlNodes = Nothing
 
@@ -103,43 +103,43 @@ Public Class frmSmartCheckUserInfo
 
         For Each objChildNode As XmlNode In objXmlNodes
 
-            delUsrStr.Initialize()
-            delUsrStr.Saup = hospR.Saup
-            delUsrStr.sMemberKey = "406"
-            delUsrStr.sYkiho = hospR.sYkiho
+            oUsr.Initialize()
+            oUsr.Saup = hospR.Saup
+            oUsr.sMemberKey = "406"
+            oUsr.sYkiho = hospR.sYkiho
 
             For Each oNode As XmlNode In objChildNode.ChildNodes
                 Select Case oNode.Name
                     Case "USERID"
-                        delUsrStr.sUserID = oNode.InnerText
+                        oUsr.sUserID = oNode.InnerText
                     Case "USERPW"
-                        delUsrStr.sUserPW = oNode.InnerText
+                        oUsr.sUserPW = oNode.InnerText
                     Case "USERNAME"
-                        delUsrStr.sUserName = oNode.InnerText
+                        oUsr.sUserName = oNode.InnerText
                     Case "USERTEL"
-                        delUsrStr.sUserTel = oNode.InnerText
+                        oUsr.sUserTel = oNode.InnerText
                 End Select
             Next
 
             '로컬테이블에서 아이디로 사용자 조회
-            If userSeek(delUsrStr) = True Then
+            If userSeek(oUsr) = True Then
 
                 '로컬테이블에서 컴퓨터 조회
-                Call computerSeek(delUsrStr)
+                Call computerSeek(oUsr)
 
             End If
 
             iRow += 1
 
             With sprList.Sheets(0)
-                .Cells(iRow, .Columns("아이디").Index).Value = delUsrStr.sUserID
-                .Cells(iRow, .Columns("병원아이디").Index).Value = delUsrStr.uID
-                .Cells(iRow, .Columns("사용자이름").Index).Value = delUsrStr.sUserName
-                .Cells(iRow, .Columns("컴퓨터이름").Index).Value = delUsrStr.sUserComName
-                .Cells(iRow, .Columns("IP").Index).Value = delUsrStr.sUserIp
-                .Cells(iRow, .Columns("MacAddress").Index).Value = delUsrStr.sUserMac
-                .Cells(iRow, .Columns("전화번호").Index).Value = delUsrStr.sUserTel
-                .Cells(iRow, .Columns("패스워드").Index).Value = delUsrStr.sUserPW
+                .Cells(iRow, .Columns("아이디").Index).Value = oUsr.sUserID
+                .Cells(iRow, .Columns("병원아이디").Index).Value = oUsr.uID
+                .Cells(iRow, .Columns("사용자이름").Index).Value = oUsr.sUserName
+                .Cells(iRow, .Columns("컴퓨터이름").Index).Value = oUsr.sUserComName
+                .Cells(iRow, .Columns("IP").Index).Value = oUsr.sUserIp
+                .Cells(iRow, .Columns("MacAddress").Index).Value = oUsr.sUserMac
+                .Cells(iRow, .Columns("전화번호").Index).Value = oUsr.sUserTel
+                .Cells(iRow, .Columns("패스워드").Index).Value = oUsr.sUserPW
             End With
 
         Next
@@ -250,29 +250,29 @@ Public Class frmSmartCheckUserInfo
 
     Private Function userSave() As Boolean
 
-        Dim delUsrStr As New userStructure
+        Dim oUsr As New userStructure
         Dim getUserCheck As Integer
 
-        delUsrStr.Initialize()
-        delUsrStr.Saup = hospR.Saup
-        delUsrStr.sMemberKey = "406"
-        delUsrStr.sYkiho = hospR.sYkiho
+        oUsr.Initialize()
+        oUsr.Saup = hospR.Saup
+        oUsr.sMemberKey = "406"
+        oUsr.sYkiho = hospR.sYkiho
 
         '아이디
-        delUsrStr.sUserID = Trim(txtID.Text)
-        If Trim(delUsrStr.sUserID) = "" Then
+        oUsr.sUserID = Trim(txtID.Text)
+        If Trim(oUsr.sUserID) = "" Then
             MsgBox("아이디를 입력하세요.!!", vbInformation, "melnono (주)")
             Return False
         End If
 
-        If Len(delUsrStr.sUserID) < 5 Then
+        If Len(oUsr.sUserID) < 5 Then
             MsgBox("아이디는 5자이상 입력하셔야합니다.!!", vbInformation, "melnono (주)")
             Return False
         End If
 
         '패스워드
-        delUsrStr.sUserPW = Trim(txtPassword.Text)
-        If Trim(delUsrStr.sUserPW) = "" Then
+        oUsr.sUserPW = Trim(txtPassword.Text)
+        If Trim(oUsr.sUserPW) = "" Then
             MsgBox("패스워드를 입력하세요.!!", vbInformation, "melnono (주)")
             Return False
         End If
@@ -284,88 +284,88 @@ Public Class frmSmartCheckUserInfo
             Return False
         End If
 
-        If Trim(delUsrStr.sUserPW) <> Trim(rePassword) Then
+        If Trim(oUsr.sUserPW) <> Trim(rePassword) Then
             MsgBox("패스워드와 패스워드확인이 서로 다릅니다.!!", vbInformation, "melnono (주)")
             Return False
         End If
 
         '사용자이름
-        delUsrStr.sUserName = Trim(txtIDName.Text)
-        If Trim(delUsrStr.sUserName) = "" Then
+        oUsr.sUserName = Trim(txtIDName.Text)
+        If Trim(oUsr.sUserName) = "" Then
             MsgBox("사용자이름을 입력하세요.!!", vbInformation, "melnono (주)")
             Return False
         End If
 
         '전화번호
-        delUsrStr.sUserTel = Trim(txtTel.Text)
-        If Trim(delUsrStr.sUserTel) = "" Then
+        oUsr.sUserTel = Trim(txtTel.Text)
+        If Trim(oUsr.sUserTel) = "" Then
             MsgBox("전화번호를 입력하세요.!!", vbInformation, "melnono (주)")
             Return False
         End If
 
         '컴퓨터이름
-        delUsrStr.sUserComName = Trim(csCombo.SelectedValue(cmbComputer, 0))
-        If Trim(delUsrStr.sUserComName) = "" Then
+        oUsr.sUserComName = Trim(csCombo.SelectedValue(cmbComputer, 0))
+        If Trim(oUsr.sUserComName) = "" Then
             MsgBox("컴퓨터이름을 선택하세요.!!", vbInformation, "melnono (주)")
             Return False
         End If
 
         '등록된 컴퓨터인지 확인
-        If computerExist(delUsrStr.sUserComName) = False Then
+        If computerExist(oUsr.sUserComName) = False Then
             MsgBox("등록된 컴퓨터이름이 없습니다.!!", vbInformation, "melnono (주)")
             Return False
         End If
 
         '컴퓨터 아이피
-        delUsrStr.sUserIp = Trim(txtIP.Text)
+        oUsr.sUserIp = Trim(txtIP.Text)
 
         '컴퓨터 Mac Address
-        delUsrStr.sUserMac = Trim(txtMacAddress.Text)
+        oUsr.sUserMac = Trim(txtMacAddress.Text)
 
         '병원아이디
-        delUsrStr.uID = Trim(csCombo.SelectedValue(cmbID, 0))
-        If Trim(delUsrStr.uID) = "" Then
+        oUsr.uID = Trim(csCombo.SelectedValue(cmbID, 0))
+        If Trim(oUsr.uID) = "" Then
             MsgBox("병원아이디를 선택하세요.!!", vbInformation, "melnono (주)")
             Return False
         End If
 
         '등록된 병원아이디인지 확인
-        If userExist(delUsrStr.uID) = False Then
+        If userExist(oUsr.uID) = False Then
             MsgBox("등록된 병원아이디가 없습니다.!!", vbInformation, "melnono (주)")
             Return False
         End If
 
-        If Trim(delUsrStr.sUserIp) = "" Then
+        If Trim(oUsr.sUserIp) = "" Then
             '컴퓨터 조회
-            computerSeek(delUsrStr)
+            computerSeek(oUsr)
         End If
 
-        If Trim(delUsrStr.sUserIp) = "" Then
-            delUsrStr.sUserIp = ComputerIPSeek(delUsrStr.sUserComName)
+        If Trim(oUsr.sUserIp) = "" Then
+            oUsr.sUserIp = ComputerIPSeek(oUsr.sUserComName)
         End If
 
-        If Trim(delUsrStr.sUserIp) = "" Then
+        If Trim(oUsr.sUserIp) = "" Then
             MsgBox("컴퓨터 아이피를 확인할 수 없습니다.!!" & vbCrLf & "해당 컴퓨터가 네트워크에 존재하는지 확인하세요.!!", vbInformation, "melnono (주)")
             Return False
         End If
 
-        If Trim(delUsrStr.sUserMac) = "" Then
-            delUsrStr.sUserMac = getMACAddressFromIP(delUsrStr.sUserIp)
+        If Trim(oUsr.sUserMac) = "" Then
+            oUsr.sUserMac = getMACAddressFromIP(oUsr.sUserIp)
         End If
 
-        If Trim(delUsrStr.sUserMac) = "" Then
+        If Trim(oUsr.sUserMac) = "" Then
             MsgBox("컴퓨터 Mac Address를 확인할 수 없습니다.!!", vbInformation, "melnono (주)")
             Return False
         End If
 
         '로컬 테이블에서 아이디등록 확인
-        If userCheck(delUsrStr.uID, delUsrStr.sUserID) = True Then Return False
+        If userCheck(oUsr.uID, oUsr.sUserID) = True Then Return False
 
         '로컬 테이블에서 컴퓨터아이디 등록 확인
-        If computerCheck(delUsrStr.uID, delUsrStr.sUserComName) = True Then Return False
+        If computerCheck(oUsr.uID, oUsr.sUserComName) = True Then Return False
 
         '스마트체크 아이디 중복확인
-        If smartCheck_ID_Duplication_Check(delUsrStr.sMemberKey, delUsrStr.sUserID, True, getUserCheck) = False Then
+        If smartCheck_ID_Duplication_Check(oUsr.sMemberKey, oUsr.sUserID, True, getUserCheck) = False Then
             Select Case getUserCheck
                 Case 0
                 Case 1
@@ -378,22 +378,22 @@ Public Class frmSmartCheckUserInfo
         End If
 
         '사용자 저장
-        If smartCheck_Save_UserInfo(delUsrStr) = False Then Return False
+        If smartCheck_Save_UserInfo(oUsr) = False Then Return False
 
         '로컬 사용자 수정
         Dim sSql As String = ""
         sSql = " UPDATE member SET "
-        sSql = sSql & " user_etc1 = '" & sqlText(delUsrStr.sUserID) & "', "
-        sSql = sSql & " user_etc2 = '" & sqlText(delUsrStr.sUserComName) & "', "
-        sSql = sSql & " user_etc3 = '" & sqlText(delUsrStr.sUserPW) & "' "
-        sSql = sSql & " WHERE user_id = '" & sqlText(delUsrStr.uID) & "' "
+        sSql = sSql & " user_etc1 = '" & sqlText(oUsr.sUserID) & "', "
+        sSql = sSql & " user_etc2 = '" & sqlText(oUsr.sUserComName) & "', "
+        sSql = sSql & " user_etc3 = '" & sqlText(oUsr.sUserPW) & "' "
+        sSql = sSql & " WHERE user_id = '" & sqlText(oUsr.uID) & "' "
         My_EXECUTE(myCon, sSql, WSREC.DBDir)
 
         '로컬 컴퓨터 테이블 수정
         sSql = " UPDATE computer SET "
-        sSql = sSql & " computer_ip = '" & sqlText(delUsrStr.sUserIp) & "', "
-        sSql = sSql & " computer_etc2 = '" & sqlText(delUsrStr.sUserMac) & "' "
-        sSql = sSql & " WHERE computer_name = '" & sqlText(delUsrStr.sUserComName) & "' "
+        sSql = sSql & " computer_ip = '" & sqlText(oUsr.sUserIp) & "', "
+        sSql = sSql & " computer_etc2 = '" & sqlText(oUsr.sUserMac) & "' "
+        sSql = sSql & " WHERE computer_name = '" & sqlText(oUsr.sUserComName) & "' "
         My_EXECUTE(myCon, sSql, WSREC.DBDir)
 
 
@@ -414,36 +414,36 @@ Public Class frmSmartCheckUserInfo
 
     Private Function userDelete() As Boolean
 
-        Dim delUsrStr As New userStructure
+        Dim oUsr As New userStructure
 
 
-        delUsrStr.Initialize()
-        delUsrStr.Saup = hospR.Saup
-        delUsrStr.sMemberKey = "406"
-        delUsrStr.sYkiho = hospR.sYkiho
+        oUsr.Initialize()
+        oUsr.Saup = hospR.Saup
+        oUsr.sMemberKey = "406"
+        oUsr.sYkiho = hospR.sYkiho
 
         '아이디
-        delUsrStr.sUserID = Trim(txtID.Text)
-        If Trim(delUsrStr.sUserID) = "" Then
+        oUsr.sUserID = Trim(txtID.Text)
+        If Trim(oUsr.sUserID) = "" Then
             MsgBox("아이디를 입력하세요.!!", vbInformation, "melnono (주)")
             Return False
         End If
 
         '병원아이디
-        delUsrStr.uID = Trim(csCombo.SelectedValue(cmbID, 0))
-        If Trim(delUsrStr.uID) = "" Then
+        oUsr.uID = Trim(csCombo.SelectedValue(cmbID, 0))
+        If Trim(oUsr.uID) = "" Then
             MsgBox("병원아이디를 선택하세요.!!", vbInformation, "melnono (주)")
             Return False
         End If
 
-        If MsgBox("아이디(" & delUsrStr.sUserID & ")를 삭제하시겠습니까?", vbYesNo + vbDefaultButton2, "melnono (주)") = vbNo Then
+        If MsgBox("아이디(" & oUsr.sUserID & ")를 삭제하시겠습니까?", vbYesNo + vbDefaultButton2, "melnono (주)") = vbNo Then
             Return False
         End If
 
         Dim getUserCheck As Integer
 
         '스마트체크 아이디 중복확인
-        If smartCheck_ID_Duplication_Check(delUsrStr.sMemberKey, delUsrStr.sUserID, True, getUserCheck) = False Then
+        If smartCheck_ID_Duplication_Check(oUsr.sMemberKey, oUsr.sUserID, True, getUserCheck) = False Then
             Select Case getUserCheck
                 Case 1
                 Case 0
@@ -455,7 +455,7 @@ Public Class frmSmartCheckUserInfo
         End If
 
         '사용자 삭제
-        If smartCheck_Delete_User(delUsrStr.sMemberKey, delUsrStr.sYkiho, delUsrStr.sUserID) = False Then Return False
+        If smartCheck_Delete_User(oUsr.sMemberKey, oUsr.sYkiho, oUsr.sUserID) = False Then Return False
 
         '로컬 사용자 수정
         Dim sSql As String = ""
@@ -463,7 +463,7 @@ Public Class frmSmartCheckUserInfo
         sSql = sSql & " user_etc1 = '', "
         sSql = sSql & " user_etc2 = '', "
         sSql = sSql & " user_etc3 = '' "
-        sSql = sSql & " WHERE user_id = '" & sqlText(delUsrStr.uID) & "' "
+        sSql = sSql & " WHERE user_id = '" & sqlText(oUsr.uID) & "' "
         My_EXECUTE(myCon, sSql, WSREC.DBDir)
 
         Return True

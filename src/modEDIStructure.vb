@@ -101,7 +101,7 @@ Public Module modEDIStructure
     Public Structure H0401V085
         Public ChungguNO As String ' 10
         Public Ilyun As String ' 5
-        Public Soesikno As String ' 4
+        Public Seosikno As String ' 4
         Public Yoyangkiho As String ' 8
         Public saupKiho As String ' 8
         Public Jongbl As String ' 1

@@ -361,7 +361,7 @@ Module modROICheck
     ''' <summary>
     ''' When isReturning is set, output is redirected, which requires UseShellExecute to be False.
     ''' </summary>
-    Public Function processStart(exeFile As String, Optional Agus As String = "", Optional workDir As String = "", Optional isReturning As Boolean = False) As String
+    Public Function processStart(exeFile As String, Optional args As String = "", Optional workDir As String = "", Optional isReturning As Boolean = False) As String
         Dim processStartInfo As New ProcessStartInfo()
         Dim p As System.Diagnostics.Process
 
@@ -374,7 +374,7 @@ Module modROICheck
             End If
 
             .WorkingDirectory = workDir
-            .Arguments = Agus
+            .Arguments = args
             .Verb = "runas"
         End With
 

@@ -11,7 +11,7 @@ Module modSmartCheck
 
 	Public rHandle As Integer
 
-	Public Declare Function User_Add Lib "SCHECK.dll" (ByVal sYkiho As String, ByVal sHospInfromation As String, ByVal sMemberKey As String) As Integer
+	Public Declare Function User_Add Lib "SCHECK.dll" (ByVal sYkiho As String, ByVal sHospInformation As String, ByVal sMemberKey As String) As Integer
 	Public Declare Function Login Lib "SCHECK.dll" (ByVal sMemberKey As String, ByVal sYkiho As String, ByVal sID As String, ByVal sPW As String) As Integer
 	Public Declare Function DataCheck Lib "SCHECK.dll" (ByVal sMemberKey As String, ByVal sYkiho As String, ByVal sID As String, ByVal sPW As String, ByVal sData As String, ByVal sResult_Path As String) As Integer
 	Public Declare Function DataCheck_All Lib "SCHECK.dll" (ByVal sMemberKey As String, ByVal sYkiho As String, ByVal sID As String, ByVal sPW As String, ByVal sData As String, ByVal sResult_Path As String) As Integer

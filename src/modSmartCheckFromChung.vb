@@ -1137,18 +1137,18 @@ Module modSmartCheckFromChung
 
         If Trim(giR.Weibgu) = "1" Then
             If UCase(Trim(giR.dbGubun)) = "P" Then
-                AT04R.Soesikno = "H042"
+                AT04R.Seosikno = "H042"
             Else
-                AT04R.Soesikno = "H040"
+                AT04R.Seosikno = "H040"
             End If
         Else
             If UCase(giR.dbGubun) = "T" Then
-                AT04R.Soesikno = "H043"
+                AT04R.Seosikno = "H043"
             Else
-                AT04R.Soesikno = "H041"
+                AT04R.Seosikno = "H041"
             End If
         End If
-        giRecordMakeTypeT = giRecordMakeTypeT & HLeft(AT04R.Soesikno, 4, False)
+        giRecordMakeTypeT = giRecordMakeTypeT & HLeft(AT04R.Seosikno, 4, False)
         AT04R.Yoyangkiho = Trim(WKSREC(giR.Saup).Yoyangno)
         giRecordMakeTypeT = giRecordMakeTypeT & HLeft(AT04R.Yoyangkiho, 8, False)
         AT04R.saupKiho = Trim(giR.Saupkiho)
