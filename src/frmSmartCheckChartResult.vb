@@ -69,7 +69,7 @@ Public Class frmSmartCheckChartResult
     ''' </summary>
     Private Function listLoad() As Boolean
 
-        Dim dR As DataTable
+        Dim dt As DataTable
         Dim sSql As String
         Dim sRow As DataRow
         Dim oscrR As smartCheckResultRecord
@@ -89,20 +89,20 @@ Public Class frmSmartCheckChartResult
         sSql = sSql & " WHERE scr_sclauto = " & osclR.Auto & " "
         sSql = sSql & " ORDER BY scr_seq ASC "
 
-        dR = My_SELECT(myCon, sSql, WSREC.DBDir)
+        dt = My_SELECT(myCon, sSql, WSREC.DBDir)
         ' With no result rows this returns False, and firstSetting then fails.
-        If dR.Rows.Count < 1 Then
-            dR.Dispose()
-            dR = Nothing
+        If dt.Rows.Count < 1 Then
+            dt.Dispose()
+            dt = Nothing
             Return False
         End If
 
         With sprList.Sheets(0)
             ' Rows are sized up front and filled by index; newRow starts at -1 so the first row is
             ' 0.
-            .RowCount = dR.Rows.Count
+            .RowCount = dt.Rows.Count
 
-            For Each sRow In dR.Rows
+            For Each sRow In dt.Rows
                 Application.DoEvents()
                 oscrR = scrReadFromRs(sRow)
                 newRow = newRow + 1
@@ -128,8 +128,8 @@ Public Class frmSmartCheckChartResult
 
         End With
 
-        dR.Dispose()
-        dR = Nothing
+        dt.Dispose()
+        dt = Nothing
 
         Return True
     End Function
@@ -293,13 +293,13 @@ Public Class frmSmartCheckChartResult
 
         sUsrStr = usrRecordToText(ousrR)
 
-        Dim fSclip As New frmSmartCheckExceptionList
+        Dim frm As New frmSmartCheckExceptionList
 
-        If fSclip.firstSetting(sUsrStr, exceptionListFile) = True Then
-            fSclip.Show()
+        If frm.firstSetting(sUsrStr, exceptionListFile) = True Then
+            frm.Show()
         End If
 
-        fSclip = Nothing
+        frm = Nothing
 
         Return True
 

@@ -332,9 +332,9 @@ Module modPreCheck
         Dim giR As giRecord
         Dim sChungguNO As String, sIlyun As String
 
-        Dim toyakCount As Integer = 0, totCnt As Integer = 0, cnt As Integer = 0
+        Dim maxIlyun As Integer = 0, totCnt As Integer = 0, cnt As Integer = 0
         Dim resultData As String
-        Dim giSang As String = ""
+        Dim giData As String = ""
         Dim giDataAll As String = ""
         '
         sSql = " UPDATE gi" & dbGFile & " SET "
@@ -375,7 +375,7 @@ Module modPreCheck
         Dim csb As csBar = New csBar("청구사전점검(일괄점검) 데이터준비중...")
         csb.Show()
 
-        toyakCount = 0
+        maxIlyun = 0
         totCnt = oDs.Rows.Count
         '
         For Each dr As DataRow In oDs.Rows
@@ -387,8 +387,8 @@ Module modPreCheck
 
             sIlyun = Mid(Trim(dr("gi_nextilyun") & ""), 11, 5)
             If Trim(sIlyun) = "" Then
-                toyakCount += 1
-                sIlyun = Format(toyakCount, "00000")
+                maxIlyun += 1
+                sIlyun = Format(maxIlyun, "00000")
             End If
 
             giR.ChungguNO = sChungguNO
@@ -400,12 +400,12 @@ Module modPreCheck
             giR.gdbName = gdbName
             giR.Etc11 = "0"
 
-            giSang = chungRecordMakeBatch(giR)
-            If Trim(giSang) = "" Then Continue For
+            giData = chungRecordMakeBatch(giR)
+            If Trim(giData) = "" Then Continue For
             If Trim(giDataAll) = "" Then
-                giDataAll = giSang
+                giDataAll = giData
             Else
-                giDataAll = giDataAll + myCRLF + giSang
+                giDataAll = giDataAll + myCRLF + giData
             End If
             '
             giUpdate(giR)

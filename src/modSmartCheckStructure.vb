@@ -266,7 +266,7 @@ Module modSmartCheckStructure
     End Function
 
     ''' <summary>
-    ''' 점검조건명세서(smartChkListRecord)의 값을 점검목록의 구조로 변환
+    ''' 점검조건명세서(smartCheckListRecord)의 값을 점검목록의 구조로 변환
     ''' </summary>
     ''' <param name="osclR">smartCheckListRecord</param>
     ''' <param name="Section">점검구분 (0:심사기준점검, 1:청구점검)</param>
@@ -334,10 +334,10 @@ Module modSmartCheckStructure
     End Function
 
     ''' <summary>
-    ''' SmartCheckList RecordSet을 smartChkListison으로 변환
+    ''' SmartCheckList RecordSet을 smartCheckListRecord으로 변환
     ''' </summary>
     ''' <param name="dR">변환할 RecordSet</param>
-    ''' <returns>smartChkListison</returns>
+    ''' <returns>smartCheckListRecord</returns>
     Function sclReadFromRs(dR As DataRow) As smartCheckListRecord
         Dim osclR As New smartCheckListRecord
 

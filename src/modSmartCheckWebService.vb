@@ -374,17 +374,17 @@ Module modSmartCheckWebService
     ''' </summary>
     Function smartCheck_Get_UserList(sMemberKey As String, sYkiho As String) As String
         Dim oSoapClient, ResObject As Object
-        Dim sGetUserAccount As String
+        Dim sGetUserList As String
 
         oSoapClient = CreateObject("MSSOAP.SoapClient30")
         oSoapClient.MSSoapInit(gsWsdlFile)
 
         ResObject = oSoapClient.Get_UserList(sMemberKey, sYkiho)
-        sGetUserAccount = CStr(ResObject)
+        sGetUserList = CStr(ResObject)
 
         oSoapClient = Nothing
 
-        Return sGetUserAccount
+        Return sGetUserList
 
     End Function
 
