@@ -441,8 +441,6 @@ Module modPreCheck
     Public Function preCheckBatchUpdate(gdbName As String, dbGFile As String, dbGubun As String, Ym As String, Week As String, Saup As String, Weibgu As String, Yuhyung As String, ChungguNO As String) As Boolean
         Dim oDs As DataTable, sSql As String
         Dim giR As giRecord
-
-        Dim cnt As Integer = 0, totCnt As Integer = 0
         '
         sSql = " SELECT *, " & Decryptsql("gi_jumin", "gijumin") & " FROM gi" & dbGFile & " "
         sSql += " WHERE gi_week = '" & Week & "' "
@@ -458,13 +456,10 @@ Module modPreCheck
             oDs = Nothing
             Return False
         End If
-        totCnt = oDs.Rows.Count
         '
         For Each dr As DataRow In oDs.Rows
             Application.DoEvents()
             '
-            cnt += 1
-
             giR = giReadFromRs(dr)
 
             giR.ChungguNO = ChungguNO

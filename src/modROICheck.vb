@@ -439,7 +439,6 @@ Module modROICheck
 
         Dim strReader As New StreamReader(cFile)
         Dim aStr As String = strReader.ReadToEnd
-        Dim jret As String = ""
 
         strReader.Close()
 
@@ -497,7 +496,6 @@ Module modROICheck
         ' to the default encoding.
         Dim strReader As New StreamReader(roiR.roiCheckFile, Encoding.GetEncoding(949))
         Dim aStr As String = strReader.ReadToEnd
-        Dim jret As String = ""
         Dim msgCount As Integer = 0
 
         strReader.Close()
@@ -519,7 +517,7 @@ Module modROICheck
 
             Dim rcr As roiCheckResultRecord = Nothing
 
-            For i As Integer = 0 To Val(msgCount) - 1
+            For i As Integer = 0 To msgCount - 1
                 rcr.Initialize()
                 rcr.chungNO = chungguNO
                 ' PatientNo is stored as rcr_ilyun. ROICheckStatusSeek matches it against the
@@ -570,10 +568,6 @@ Module modROICheck
         Dim qry As String = ""
         Dim giR As New giRecord
 
-        Dim Ilyun As String = ""
-
-        Dim curCount As Integer = 0
-
         qry = " SELECT *, " & Decryptsql("gi_jumin", "gijumin") & " FROM gi" & dbGFile & " "
         qry += " WHERE gi_week = '" & sqlEscape(Week) & "' "
         qry += " AND gi_saup = '" & sqlEscape(Saup) & "' "
@@ -592,12 +586,8 @@ Module modROICheck
             Return False
         End If
 
-        Dim allCount As Integer = rs.Rows.Count
-
         For Each row As DataRow In rs.Rows
             Application.DoEvents()
-
-            curCount += 1
 
             giR = giReadFromRs(row)
 
@@ -622,7 +612,6 @@ Module modROICheck
     ''' </summary>
     Private Function serviceStatusCheck(svcName As String, Optional onStart As Boolean = False, Optional StopAndStart As Boolean = False) As Boolean
         Dim runningService As New ServiceProcess.ServiceController(svcName)
-        Dim runningStatus As Boolean = True
 
         If onStart Then
             If runningService.Status <> ServiceProcess.ServiceControllerStatus.Running Then
@@ -635,10 +624,7 @@ Module modROICheck
                     runningService.Dispose()
                     runningService = New ServiceProcess.ServiceController(svcName)
 
-                    runningStatus = True
-
                     If runningService.Status = ServiceProcess.ServiceControllerStatus.Running Then
-                        runningStatus = True
                         Exit Do
                     End If
 
@@ -653,10 +639,7 @@ Module modROICheck
                     runningService.Dispose()
                     runningService = New ServiceProcess.ServiceController(svcName)
 
-                    runningStatus = False
-
                     If runningService.Status = ServiceProcess.ServiceControllerStatus.Stopped Then
-                        runningStatus = False
                         Exit Do
                     End If
 
@@ -671,10 +654,7 @@ Module modROICheck
                 runningService.Dispose()
                 runningService = New ServiceProcess.ServiceController(svcName)
 
-                runningStatus = True
-
                 If runningService.Status = ServiceProcess.ServiceControllerStatus.Running Then
-                    runningStatus = True
                     Exit Do
                 End If
 
@@ -714,8 +694,6 @@ Module modROICheck
 
         Dim strReader As New StreamReader(cFile, Encoding.GetEncoding(949))
         Dim aStr As String = strReader.ReadToEnd
-        Dim jret As String = ""
-        Dim msgCount As Integer = 0
 
         strReader.Close()
 
@@ -736,7 +714,7 @@ Module modROICheck
 
             Dim rdsR As roiDiseasesRecord = Nothing
 
-            For i As Integer = 0 To Val(rbR.diseaseCount) - 1
+            For i As Integer = 0 To rbR.diseaseCount - 1
                 rdsR.Initialize()
 
                 rdsR.ruleGubun = .SelectToken("$.Diseases[" & i & "].RuleGubun")
@@ -755,7 +733,7 @@ Module modROICheck
 
             Dim rnsR As roiNeedsRecord = Nothing
 
-            For i As Integer = 0 To Val(rbR.needCount) - 1
+            For i As Integer = 0 To rbR.needCount - 1
                 rnsR.Initialize()
 
                 rnsR.ruleGubun = .SelectToken("$.Needs[" & i & "].RuleGubun")
@@ -773,7 +751,7 @@ Module modROICheck
 
             Dim rbsR As roiBasisRecord = Nothing
 
-            For i As Integer = 0 To Val(rbR.basisCount) - 1
+            For i As Integer = 0 To rbR.basisCount - 1
                 rbsR.Initialize()
 
                 rbsR.Gubun = .SelectToken("$.basis[" & i & "].Gubun")
@@ -827,7 +805,6 @@ Module modROICheck
 
         Dim strReader As New StreamReader(cFile, Encoding.GetEncoding(949))
         Dim aStr As String = strReader.ReadToEnd
-        Dim jret As String = ""
 
         strReader.Close()
 
@@ -876,7 +853,6 @@ Module modROICheck
 
         Dim strReader As New StreamReader(cFile, Encoding.GetEncoding(949))
         Dim aStr As String = strReader.ReadToEnd
-        Dim jret As String = ""
 
         strReader.Close()
 
@@ -900,7 +876,7 @@ Module modROICheck
 
             Dim tStr As String = ""
 
-            For i As Integer = 0 To Val(msgCount) - 1
+            For i As Integer = 0 To msgCount - 1
                 ' As with the rule arrays, codes are stored from index 1 upward.
                 tStr = .SelectToken("$.MsgCode[" & i & "]")
 

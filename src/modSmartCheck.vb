@@ -568,9 +568,6 @@ Module modSmartCheck
 		Dim bStopped As Boolean = False
 		Dim fr As New StreamReader(sresultPath, System.Text.Encoding.GetEncoding("ks_c_5601-1987"))
 
-		Dim iCount As Integer = System.IO.File.ReadAllLines(sresultPath).Length
-
-
 		Do While fr.Peek() > -1 'peek 연결 유무를 조사한다. _ 더이상 읽을 데이터가 없을때 -1을 반환한다.
 			Application.DoEvents()
 			strOneLine = ""
@@ -749,8 +746,6 @@ Module modSmartCheck
 
 
 		Dim fr As New StreamReader(sresultPath, System.Text.Encoding.GetEncoding("ks_c_5601-1987"))
-
-		Dim iCount As Integer = System.IO.File.ReadAllLines(sresultPath).Length
 
 		Do While fr.Peek() > -1 'peek 연결 유무를 조사한다. _ 더이상 읽을 데이터가 없을때 -1을 반환한다.
 			Application.DoEvents()
