@@ -26,9 +26,7 @@ Public Class clsROICheck
         myCRLF = vbCrLf
 
         ' mIlyun is "" when the caller omits it.
-        Dim rSt As Boolean = ROIChungDataMake(pHandle, gdbName, dbGFile, dbGubun, Ym, Week, Saup, Weibgu, Chart, Yuhyung, ackGubun, Inymd, giDup, "", mIlyun)
-
-        Return rSt
+        Return ROIChungDataMake(pHandle, gdbName, dbGFile, dbGubun, Ym, Week, Saup, Weibgu, Chart, Yuhyung, ackGubun, Inymd, giDup, "", mIlyun)
 
     End Function
 
@@ -50,9 +48,7 @@ Public Class clsROICheck
 
         myCRLF = vbCrLf
 
-        Dim rSt As Boolean = ROICheckBatchStart(pHandle, gdbName, dbGFile, dbGubun, Ym, Week, Saup, Weibgu, Yuhyung)
-
-        Return rSt
+        Return ROICheckBatchStart(pHandle, gdbName, dbGFile, dbGubun, Ym, Week, Saup, Weibgu, Yuhyung)
 
     End Function
 

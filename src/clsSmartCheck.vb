@@ -37,12 +37,10 @@ Public Class clsSmartCheck
         rHandle = pHandle
         baseTableCreate()
 
-        ' This path always passes "0" as tjuksinBong; the caller cannot supply it.
-        Dim tjuksinBong As String = "0"
-        Dim rST As Boolean = smartCheckStart(pHandle, preCheckMessage, Saup, Weibgu, Chart, Yuhyung, Jinchal, Ibymd, Symd, Eymd,
-                                                tjuksinBong, "", "", "", "", 0, False, False)
-
-        Return rST
+        ' This path always passes "0" as Section; the caller cannot supply it.
+        Dim Section As String = "0"
+        Return smartCheckStart(pHandle, preCheckMessage, Saup, Weibgu, Chart, Yuhyung, Jinchal, Ibymd, Symd, Eymd,
+                               Section, "", "", "", "", 0, False, False)
 
     End Function
 
@@ -58,13 +56,10 @@ Public Class clsSmartCheck
         baseTableCreate()
 
         ' The single-claim and batch paths set myCRLF to "^" as the line break, while the ROI
-        ' paths set vbCrLf. This path does not set it, so it keeps the value from whichever entry
-        ' point ran last.
+        ' paths set vbCrLf.
         myCRLF = "^"
 
-        Dim rSt As Boolean = chungDataMake(gdbName, dbGFile, dbGubun, Ym, Week, Saup, Weibgu, Chart, Yuhyung, ackGubun, Inymd, giDup, "", "")
-
-        Return rSt
+        Return chungDataMake(gdbName, dbGFile, dbGubun, Ym, Week, Saup, Weibgu, Chart, Yuhyung, ackGubun, Inymd, giDup, "", "")
 
     End Function
 
@@ -83,9 +78,7 @@ Public Class clsSmartCheck
 
         myCRLF = "^"
 
-        Dim rSt As Boolean = smartCheckBatchStart(gdbName, dbGFile, dbGubun, Ym, Week, Saup, Weibgu, Yuhyung)
-
-        Return rSt
+        Return smartCheckBatchStart(gdbName, dbGFile, dbGubun, Ym, Week, Saup, Weibgu, Yuhyung)
 
     End Function
 
@@ -99,9 +92,7 @@ Public Class clsSmartCheck
 
         baseTableCreate()
 
-        Dim rSt As Boolean = checkResultSeek(Ym, Week, Saup, Weibgu, Chart, Yuhyung, ackGubun, Inymd, giDup)
-
-        Return rSt
+        Return checkResultSeek(Ym, Week, Saup, Weibgu, Chart, Yuhyung, ackGubun, Inymd, giDup)
 
     End Function
 
