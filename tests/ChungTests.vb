@@ -2,7 +2,7 @@ Imports System.Text
 Imports valneZo
 
 ''' <summary>
-''' Jobs 3-5: smartCheckFromChung, smartCheckFromBatch and smartCheckResult on claims of the suffix tables gi2401 etc.
+''' smartCheckFromChung, smartCheckFromBatch and smartCheckResult on claims of the suffix tables gi2401 etc.
 ''' </summary>
 Public Class ChungTests
 

@@ -3,7 +3,7 @@ Imports cspModCommon
 Imports valneZo
 
 ''' <summary>
-''' Job 1: smartCheckHospInfo opens the SmartCheck user screen and, from it or before it, the hospital screen.
+''' smartCheckHospInfo opens the SmartCheck user screen and, from it or before it, the hospital screen.
 ''' </summary>
 Public Class HospInfoTests
 

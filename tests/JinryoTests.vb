@@ -4,7 +4,7 @@ Imports valneZo
 Imports cspModCommon.modCommon
 
 ''' <summary>
-''' Job 2: smartCheckFromJinryo checks one treatment record's message and opens the results screen.
+''' smartCheckFromJinryo checks one treatment record's message and opens the results screen.
 ''' </summary>
 Public Class JinryoTests
 

@@ -5,7 +5,7 @@ Imports cspModCommon
 Imports valneZo
 
 ''' <summary>
-''' Jobs 7-9: the ROI check. Every ROI request first asks Windows for the "ROI Service" (ServiceController), which Mono
+''' The ROI check. Every ROI request first asks Windows for the "ROI Service" (ServiceController), which Mono
 ''' does not implement, so these tests follow each job up to that call.
 ''' </summary>
 Public Class ROITests

@@ -1,7 +1,7 @@
 Imports valneZo
 
 ''' <summary>
-''' Job 6: smartCheckResultDetail shows the stored detail panes of one check code.
+''' smartCheckResultDetail shows the stored detail panes of one check code.
 ''' </summary>
 Public Class ResultDetailTests
 
