@@ -1288,7 +1288,7 @@ Module modSmartCheckFromChung
                 gsR.skGubun = "1"
             Else
                 If Trim(gsR.skGubun) <> "3" Then
-                    gsR.skGubun = "2'"
+                    gsR.skGubun = "2"
                 End If
             End If
             gsRecord = gsRecordMake(gsR, giR)
