@@ -31,7 +31,7 @@ Public Class frmSmartCheckExceptionList
         Dim s As String
         Dim rec As exceptionRecord
         Dim ii As Integer = -1
-        Dim y As Color
+        Dim foreColor As Color
 
         rec = New exceptionRecord
 
@@ -52,9 +52,9 @@ Public Class frmSmartCheckExceptionList
                     ' lookups.
                     .Cells(ii, .Columns("점검코드").Index).Value = rec.sTaskID
                     .Cells(ii, .Columns("점검메세지").Index).Value = rec.sTaskMessage
-                    ' The category colour comes back through y.
-                    .Cells(ii, .Columns("점검구분").Index).Value = scrGubunNameSeek(rec.sGubun, y)
-                    .Cells(ii, .Columns("점검구분").Index).ForeColor = y
+                    ' The category colour comes back through foreColor.
+                    .Cells(ii, .Columns("점검구분").Index).Value = scrGubunNameSeek(rec.sGubun, foreColor)
+                    .Cells(ii, .Columns("점검구분").Index).ForeColor = foreColor
                     .Cells(ii, .Columns("제외아이디").Index).Value = rec.sID
                     .Cells(ii, .Columns("점검룰명칭").Index).Value = rec.sRule
                     .Rows(ii).Height = .GetPreferredRowHeight(ii)
